@@ -101,7 +101,7 @@ Partial Class StatisticsChartControl
         Me.DataGridViewStatistics.DefaultCellStyle = DataGridViewCellStyle3
         resources.ApplyResources(Me.DataGridViewStatistics, "DataGridViewStatistics")
         Me.DataGridViewStatistics.Name = "DataGridViewStatistics"
-        Me.DataGridViewStatistics.RowTemplate.Height = 18
+        Me.DataGridViewStatistics.RowTemplate.Height = 22
         '
         'onoff
         '
