@@ -135,6 +135,7 @@ Public Class Statistics
         For FormColumns = 1 To 2
             StatisticsForm_Resize()
         Next
+        FormColumns = 2
 
 
     End Sub
@@ -433,7 +434,7 @@ Public Class Statistics
                     Select Case index1
                         Case 0
                             Dim day As Date
-                            If Date.TryParse(str, day) = True Then
+                            If Date.TryParse(str, Nothing, Globalization.DateTimeStyles.NoCurrentDateDefault, day) = True AndAlso day.Year > 1 Then
                                 DateTime.Add(CDate(str))
                             Else
 
@@ -526,7 +527,7 @@ Public Class Statistics
                 Select Case index1
                     Case 0
                         Dim day As Date
-                        If Date.TryParse(str, day) = True Then
+                        If Date.TryParse(str, Nothing, Globalization.DateTimeStyles.NoCurrentDateDefault, day) = True AndAlso day.Year > 1 Then
                             DateTime.Add(CDate(str))
                         Else
                             If msgboxvisible Then
@@ -630,7 +631,7 @@ Public Class Statistics
                         End If
 
                     Case 102 To 109
-                        IntegAtSection(index1 - 101).Add(CDbl(str))
+                        IntegAtSection(index1 - 101 + (modulecount - 1) * 8).Add(CDbl(str))
 
                 End Select
             Next index1
@@ -672,7 +673,7 @@ Public Class Statistics
                 Select Case index1
                     Case 0
                         Dim day As Date
-                        If Date.TryParse(str, day) = True Then
+                        If Date.TryParse(str, Nothing, Globalization.DateTimeStyles.NoCurrentDateDefault, day) = True AndAlso day.Year > 1 Then
                             DateTime.Add(CDate(str))
                         Else
                             If msgboxvisible Then
@@ -773,7 +774,7 @@ Public Class Statistics
                         End If
 
                     Case 102 To 109
-                        IntegAtSection(index1 - 101).Add(CDbl(str))
+                        IntegAtSection(index1 - 101 + (Measuremoduleumber - 1) * 8).Add(CDbl(str))
                 End Select
             Next index1
         End If
@@ -1678,24 +1679,24 @@ Public Class Statistics
             ' 1's log decides when reading stops.
             If LineCount = i Then
 
+                line1 = sr1.ReadLine()
                 If InStr(line1, "MMS Manager started") = 0 And InStr(line1, "Time") = 0 And InStr(line1, "System configuration") = 0 And InStr(line1, "[") = 0 Then
-                    line1 = sr1.ReadLine()
                     Measuremoduleumber = 1
                     AddDataLineMeasureRead(line1)
 
 
                 End If
 
+                line2 = sr2.ReadLine()
                 If InStr(line2, "MMS Manager started") = 0 And InStr(line2, "Time") = 0 And InStr(line2, "System configuration") = 0 And InStr(line2, "[") = 0 Then
-                    line2 = sr2.ReadLine()
                     Measuremoduleumber = 2
                     AddDataLineMeasureRead(line2)
 
                 End If
 
                 ' The third log is read only when three modules are merged.
+                If modulecount = 3 Then line3 = sr3.ReadLine()
                 If modulecount = 3 And InStr(line3, "MMS Manager started") = 0 And InStr(line3, "Time") = 0 And InStr(line3, "System configuration") = 0 And InStr(line3, "[") = 0 Then
-                    line3 = sr3.ReadLine()
                     Measuremoduleumber = 3
                     AddDataLineMeasureRead(line3)
                 End If

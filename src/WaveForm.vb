@@ -88,8 +88,8 @@ Public Class WaveForm
         End With
 
         Me.Text = My.Resources.波形
-        StatisticsChartControl11.DataGridViewStatistics.Columns("MIN").Visible = False
-        StatisticsChartControl11.DataGridViewStatistics.Columns("MAX").Visible = False
+        StatisticsChartControl11.DataGridViewStatistics.Columns("Min").Visible = False
+        StatisticsChartControl11.DataGridViewStatistics.Columns("Max").Visible = False
         StatisticsChartControl11.DataGridViewStatistics.Columns("Avg").Visible = False
         StatisticsChartControl11.DataGridViewStatistics.Columns("Sigma").Visible = False
         StatisticsChartControl11.WaveButton.Visible = False

@@ -268,7 +268,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Inherits Control
         Implements ISupportInitialize
 
-        Private Shared ReadOnly Palette As Color() = {Color.RoyalBlue, Color.Orange, Color.Green, Color.Red, Color.Purple, Color.Brown, Color.HotPink, Color.Gray, Color.Olive, Color.DarkCyan, Color.Navy, Color.DarkOrange, Color.Lime, Color.Maroon, Color.Indigo, Color.Chocolate, Color.Magenta, Color.Black, Color.Gold, Color.Teal, Color.SkyBlue, Color.Salmon, Color.YellowGreen, Color.SlateBlue}
+        Private Shared ReadOnly Palette As Color() = {Color.RoyalBlue, Color.Orange, Color.Green, Color.Red, Color.Purple, Color.Brown, Color.HotPink, Color.Gray, Color.Olive, Color.DarkCyan, Color.Navy, Color.DarkOrange, Color.Lime, Color.Maroon, Color.Indigo, Color.Chocolate, Color.Magenta, Color.DarkKhaki, Color.Gold, Color.Teal, Color.SkyBlue, Color.Salmon, Color.YellowGreen, Color.SlateBlue}
         Private Shared ReadOnly Live As New List(Of WeakReference)
         Private Shared WithEvents Repaint As Timer
         Private Shared changed As Boolean

@@ -1,26 +1,53 @@
+Imports System.Reflection
+
 ''' <summary>
-''' Answers the modal dialog that the program opens next: types the file name into the open-file
-''' dialog, or presses a message box's button, so no modal box waits for a person.
+''' Answers the modal boxes that the program opens next, in turn, so that no box waits for a
+''' person: types a file name into the open-file dialog, or presses a button.
 ''' </summary>
 Public Module Dialogs
 
+    ''' <summary>The texts of the message boxes answered so far.</summary>
     Public Messages As New List(Of String)
+    Private ReadOnly Answers As New Queue(Of Action(Of Form))
+    Private WithEvents Watch As New Timer With {.Interval = 100}
+    Private lastAnswered As Form
 
-    Public Sub AnswerNext(ByVal answer As String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub(sender, e)
-                               For Each f As Form In Application.OpenForms
-                                   If f.Modal Then
-                                       t.Stop()
-                                       t.Dispose()
-                                       Console.WriteLine("modal " & f.GetType().FullName & " active=" & If(f.ActiveControl Is Nothing, "-", f.ActiveControl.GetType().FullName) & " accept=" & If(f.AcceptButton Is Nothing, "-", f.AcceptButton.GetType().FullName))
-                                       f.ActiveControl.Text = answer
-                                       CType(f.AcceptButton, Button).PerformClick()
-                                       Return
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
+    Public Sub Answer(ByVal act As Action(Of Form))
+        Answers.Enqueue(act)
+        Watch.Start()
     End Sub
+
+    Private Sub Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watch.Tick
+        For Each f As Form In Application.OpenForms
+            If f.Modal AndAlso f IsNot lastAnswered AndAlso Answers.Count > 0 Then
+                lastAnswered = f
+                Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(f)))
+                If Answers.Count = 1 Then Watch.Stop()
+                Answers.Dequeue()(f)
+                Return
+            End If
+        Next
+    End Sub
+
+    Public Sub AnswerFile(ByVal fileName As String)
+        Answer(Sub(f)
+                   f.ActiveControl.Text = fileName
+                   CType(f.AcceptButton, Button).PerformClick()
+               End Sub)
+    End Sub
+
+    Public Sub Press(ByVal buttonText As String)
+        Answer(Sub(f) FindButton(f, buttonText).PerformClick())
+    End Sub
+
+    Public Function FindButton(ByVal parent As Control, ByVal buttonText As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text = buttonText Then Return CType(c, Button)
+            Dim inner As Button = FindButton(c, buttonText)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
 
 End Module

@@ -1,14 +1,18 @@
+Imports System.Reflection
 Imports TrendViewerForMVS
 Imports App = TrendViewerForMVS.My
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>The main window as the program makes it: its default instance, shown.</summary>
+''' <summary>The main window as the program makes it (its default instance), and its private parts.</summary>
 Public Module MainWindow
+
+    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
     Public Function Open() As Statistics
         Dim old As Statistics = App.MyProject.Forms.Statistics
         If old IsNot Nothing Then old.Dispose()
+        Dialogs.Messages.Clear()
         Dim form As Statistics = App.MyProject.Forms.Statistics
         form.Show()
         Application.DoEvents()
@@ -19,23 +23,41 @@ Public Module MainWindow
         Return CType(form.FlowLayoutPanel1.Controls("StatisticsChartControl" & i), StatisticsChartControl)
     End Function
 
-End Module
+    ''' <summary>Calls a private method, a menu item's Click handler for example.</summary>
+    Public Function Run(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
+    End Function
 
-Public Class StartTests
-
-    <Fact>
-    Public Sub MainWindowShowsSevenTitledChartsAndHidesTheOtherThree()
-        Dim form As Statistics = MainWindow.Open()
-        Dim titles As String() = {App.Resources.ピーク値, App.Resources.ピーク到達時間, App.Resources.t秒後圧力値, App.Resources.突き出し圧力値, App.Resources.積分値, App.Resources.ピーク到達積分値, App.Resources.トリガ間隔}
-        For i As Integer = 1 To 7
-            Assert.True(Chart(form, i).Visible)
-            Assert.Equal(titles(i - 1), Chart(form, i).Chart1.Titles(0).Text)
-        Next
-        For i As Integer = 8 To 10
-            Assert.False(Chart(form, i).Visible)
-        Next
-        Assert.Equal("ピーク値", Chart(form, 1).Chart1.Titles(0).Text)
-        Assert.StartsWith("Version1.0.0", form.ToolStripStatusLabel6.Text)
+    ''' <summary>Calls a Click handler with its menu item or button as the sender.</summary>
+    Public Sub Click(ByVal target As Object, ByVal handler As String)
+        Dim item As PropertyInfo = target.GetType().GetProperty(handler.Substring(0, handler.IndexOf("_Click")), Flags)
+        Run(target, handler, If(item Is Nothing, Nothing, item.GetValue(target)), EventArgs.Empty)
     End Sub
 
-End Class
+    Public Function Field(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, Flags).GetValue(target)
+    End Function
+
+    ''' <summary>File > トレンド, answering its open-file dialog with the log.</summary>
+    Public Function OpenLog(ByVal logFile As String) As Statistics
+        Dim form As Statistics = Open()
+        Dialogs.AnswerFile(logFile)
+        Click(form, "トレンドToolStripMenuItem_Click")
+        Return form
+    End Function
+
+    ''' <summary>The channel lists of one kind (PkPrs, IntegAtSection, ...), slot 1 to 24.</summary>
+    Public Function Slot(ByVal form As Statistics, ByVal name As String, ByVal i As Integer) As ArrayList
+        Return CType(Field(form, name), ArrayList())(i)
+    End Function
+
+    ''' <summary>Lets the message loop run for a while, for timers.</summary>
+    Public Sub Pump(ByVal milliseconds As Integer)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < milliseconds
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+End Module
