@@ -272,7 +272,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Private Shared ReadOnly Live As New List(Of WeakReference)
         Private Shared WithEvents Repaint As Timer
         Private Shared changed As Boolean
-        Private lastPane As GraphPane
         Private dragStart As Point
         Private dragging As Boolean
 
@@ -355,7 +354,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             area.AxisY.DrawnMax = pane.YAxis.Scale.Max
             AddCursorLine(pane, area.CursorX, True)
             AddCursorLine(pane, area.CursorY, False)
-            lastPane = pane
             Return pane
         End Function
 
@@ -390,7 +388,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             MyBase.OnMouseUp(e)
             If Not dragging OrElse ChartAreas.Count = 0 Then Return
             dragging = False
-            Dim pane As GraphPane = If(lastPane, BuildPane())
+            Dim pane As GraphPane = BuildPane()
             If Not pane.Chart.Rect.Contains(dragStart) Then Return
             Dim area As ChartArea = ChartAreas(0)
             Dim x1, y1, x2, y2 As Double

@@ -1,0 +1,122 @@
+Imports TrendViewerForMVS
+Imports App = TrendViewerForMVS.My
+
+''' <summary>The jobs on one chart: cursor, channel selection, on/off, zoom and the axis dialog.</summary>
+Public Class ChartTests
+
+    Private Shared Sub Mouse(ByVal ch As StatisticsChartControl, ByVal x1 As Integer, ByVal x2 As Integer)
+        Dim y As Integer = ch.Chart1.Height \ 2
+        Run(ch.Chart1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y, 0))
+        Run(ch.Chart1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y, 0))
+    End Sub
+
+    Private Shared Sub Key(ByVal form As Form, ByVal k As Keys)
+        Run(form, "Form1_KeyDown", form, New KeyEventArgs(k))
+    End Sub
+
+    <Fact>
+    Public Sub ClickAndLeftRightMoveTheCursorOnAllChartsAndFillTheStatusBar()
+        Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 10)))
+        Dim ch As StatisticsChartControl = Chart(form, 3)
+        Mouse(ch, ch.Chart1.Width \ 2, ch.Chart1.Width \ 2)
+        Dim pos As Integer = ch.CursorPositon
+        Assert.InRange(pos, 2, 9)
+        Assert.True(ch.WaveButton.Visible)
+        Assert.Same(ch, form.LastSelection)
+        Key(form, Keys.Right)
+        For i As Integer = 1 To 10
+            Assert.Equal(pos + 1, Chart(form, i).CursorPositon)
+        Next
+        Assert.Equal(App.Resources.t秒後圧力値, form.ToolStripStatusLabel1.Text)
+        Assert.StartsWith("1030/1031/1032/1033/1034/1035/1036/1037/0/", form.ToolStripStatusLabel2.Text)
+        Assert.Equal(CStr(#12/15/2026 10:15:00 AM#.AddSeconds(30 * (pos + 1))), form.ToolStripStatusLabel3.Text)
+        Assert.Equal(CStr(pos + 1), form.ToolStripStatusLabel4.Text)
+        Key(form, Keys.Left)
+        Key(form, Keys.Left)
+        Assert.Equal(pos - 1, Chart(form, 1).CursorPositon)
+    End Sub
+
+    <Fact>
+    Public Sub ARowHeaderSelectsAChannelAndUpDownFindTheShotsOutOfTolerance()
+        Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 10)))
+        Dim ch As StatisticsChartControl = Chart(form, 1)
+        Run(ch, "DataGridViewStatistics_RowHeaderMouseClick", ch.DataGridViewStatistics, New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Assert.Same(ch.Chart1.Series("Series1"), ch.CurrentSeries)
+        Assert.Equal(105.8, ch.Standard, 6)
+        ch.CursorPositon = 1
+        Key(form, Keys.Up)
+        Assert.Equal(7, ch.CursorPositon)
+        Assert.Equal(150.0, ch.Chart1.ChartAreas(0).CursorY.Position)
+        Key(form, Keys.Up)
+        Assert.Equal(7, ch.CursorPositon)
+        ch.CursorPositon = 10
+        Key(form, Keys.Down)
+        Assert.Equal(7, ch.CursorPositon)
+        ' With the standard 100 and tolerance 1 of the axis dialog, 102 is out too.
+        ch.Standard = 100
+        ch.Tolerance = 1
+        Key(form, Keys.Down)
+        Assert.Equal(5, ch.CursorPositon)
+        Key(form, Keys.Up)
+        Assert.Equal(7, ch.CursorPositon)
+    End Sub
+
+    <Fact>
+    Public Sub TheOnOffBoxHidesAndShowsAChannel()
+        Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 3)))
+        Dim grid As DataGridView = Chart(form, 2).DataGridViewStatistics
+        grid.Item(0, 1).Value = False
+        Assert.False(Chart(form, 2).Chart1.Series("Series2").Enabled)
+        grid.Item(0, 1).Value = True
+        Assert.True(Chart(form, 2).Chart1.Series("Series2").Enabled)
+        Assert.True(CBool(Chart(form, 2).DataGridViewStatistics.Item(0, 2).Value))
+    End Sub
+
+    <Fact>
+    Public Sub ZoomingOneChartZoomsTheOthers()
+        Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 10)))
+        Dim ch As StatisticsChartControl = Chart(form, 2)
+        Mouse(ch, ch.Chart1.Width \ 3, ch.Chart1.Width * 2 \ 3)
+        Dim view = ch.Chart1.ChartAreas(0).AxisX.ScaleView
+        Assert.InRange(view.Size, 1, 9)
+        For i As Integer = 1 To 10
+            Assert.Equal(view.Position, Chart(form, i).Chart1.ChartAreas(0).AxisX.ScaleView.Position)
+            Assert.Equal(view.Size, Chart(form, i).Chart1.ChartAreas(0).AxisX.ScaleView.Size)
+        Next
+        Assert.Same(ch, form.LastSelection)
+    End Sub
+
+    <Fact>
+    Public Sub TheAxisDialogShowsTheViewAndOkAppliesIt()
+        Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 10)))
+        Dim ch As StatisticsChartControl = Chart(form, 1)
+        Run(ch, "DataGridViewStatistics_RowHeaderMouseClick", ch.DataGridViewStatistics, New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Dim area = ch.Chart1.ChartAreas(0)
+        area.AxisX.ScaleView.Position = 2
+        area.AxisX.ScaleView.Size = 6
+        Dim shown As Decimal() = Nothing
+        Dialogs.Answer(Sub(f)
+                           shown = {"Xmin", "Xsize", "STD", "Tol"}.Select(Function(n) CType(f.Controls.Find("NumericUpDown" & n, True)(0), NumericUpDown).Value).ToArray()
+                           CType(f.Controls.Find("NumericUpDownYmin", True)(0), NumericUpDown).Value = 90
+                           CType(f.Controls.Find("NumericUpDownYsize", True)(0), NumericUpDown).Value = 70
+                           CType(f.Controls.Find("NumericUpDownTol", True)(0), NumericUpDown).Value = 3
+                           Dialogs.FindButton(f, "OK").PerformClick()
+                       End Sub)
+        Run(ch, "座標軸設定ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(New Decimal() {2, 6, 105.8D, CDec(ch.DataGridViewStatistics.Rows(0).Cells(5).Value)}, shown)
+        Assert.Equal(90.0, area.AxisY.ScaleView.Position)
+        Assert.Equal(70.0, area.AxisY.ScaleView.Size)
+        Assert.Equal(2.0, area.AxisX.ScaleView.Position)
+        Assert.False(area.AxisX.IsMarginVisible)
+        Assert.Equal(3.0, ch.Tolerance)
+
+        Dialogs.Answer(Sub(f)
+                           CType(f.Controls.Find("NumericUpDownTol", True)(0), NumericUpDown).Value = 9
+                           CType(f.CancelButton, Button).PerformClick()
+                       End Sub)
+        Run(ch, "座標軸設定ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(3.0, ch.Tolerance)
+        Assert.Equal(70.0, area.AxisY.ScaleView.Size)
+    End Sub
+
+End Class
