@@ -133,7 +133,8 @@ Public Class WaveForm
     End Sub
 
     Private Sub ChartValueStatusUpdate(ByRef sender As StatisticsChartControl)
-
+        ' The values at the cursor from channel 1 on, as the main window's status bar shows them.
+        ToolStripStatusLabel1.Text = String.Join("/", sender.Value.Skip(1))
     End Sub
     ''' <summary>
     ''' Loads one single-module file and replaces all plotted and stored channel data.
@@ -325,7 +326,7 @@ Public Class WaveForm
 
             alltext = myReader.ReadToEnd()
 
-            temp2array = Split(alltext, vbCrLf)
+            If filename Like "*MODULE2*" Then temp2array = Split(alltext, vbCrLf)
             temp3array = Split(alltext, vbCrLf)
 
             tempmaxlength = tempArray.Length

@@ -33,8 +33,21 @@ Public Module TestData
         Return file
     End Function
 
-    Public Function LogName(ByVal moduleNo As Integer) As String
-        Return "Trend_LineA_Press_001_MODULE" & moduleNo & "_261215.csv"
+    Public Function LogName(ByVal moduleNo As Integer, Optional ByVal lineName As String = "LineA") As String
+        Return "Trend_" & lineName & "_Press_001_MODULE" & moduleNo & "_261215.csv"
+    End Function
+
+    ''' <summary>
+    ''' The waveform of a shot, stamped offset seconds after the shot's logged time: sampled every
+    ''' 2 ms, eight channels, channel c of module m reading m * 100 + c * 10 + sample.
+    ''' </summary>
+    Public Function WriteWave(ByVal shot As Integer, ByVal moduleNo As Integer, ByVal offset As Integer, Optional ByVal lineName As String = "LineA") As String
+        Directory.CreateDirectory(WaveFolder)
+        Dim stamp As Date = New Date(2026, 12, 15, 10, 15, 0).AddSeconds(30 * shot + offset)
+        Dim file As String = Path.Combine(WaveFolder, "all_" & lineName & "_Press_Shot" & shot & "_20261215_" & stamp.ToString("HHmmss") & "_MODULE" & moduleNo & "_261215.csv")
+        Dim rows = Enumerable.Range(0, 5).Select(Function(k) (k * 0.002).ToString(Globalization.CultureInfo.InvariantCulture) & "," & String.Join(",", Enumerable.Range(1, 8).Select(Function(c) If(k = 1 And c = 8, "", (moduleNo * 100 + c * 10 + k).ToString))))
+        IO.File.WriteAllText(file, String.Join(vbCrLf, {"Wave", "Sampling:Period:2ms", "", "", "", "", "time,ch1,ch2,ch3,ch4,ch5,ch6,ch7,ch8"}.Concat(rows)), Text.Encoding.GetEncoding("Shift_JIS"))
+        Return file
     End Function
 
 End Module
