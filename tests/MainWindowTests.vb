@@ -15,6 +15,11 @@ Public Class MainWindowTests
         Assert.Equal(105.8, CDbl(row.Cells(2).Value), 6)
         Assert.Equal(150.0, CDbl(row.Cells(3).Value))
         Assert.Equal(100.0, CDbl(row.Cells(4).Value))
+        ' Sigma divides by the count (population), not by the count less one.
+        Assert.Equal(Math.Sqrt((4 * 3.8 ^ 2 + 5 * 5.8 ^ 2 + 44.2 ^ 2) / 10), CDbl(row.Cells(5).Value), 9)
+        ' An empty channel's row holds its number, 0 as average and 0 as sigma.
+        Dim empty As DataGridViewRow = Chart(form, 1).DataGridViewStatistics.Rows(8)
+        Assert.Equal({True, 9, 0.0, 0.0, Nothing, Nothing}, empty.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))
         Assert.Equal("MMS統計データ Trend_LineA_Press_001_MODULE1_261215", form.Text)
         Assert.False(Chart(form, 8).Visible)
         Assert.Empty(Dialogs.Messages)
@@ -84,6 +89,17 @@ Public Class MainWindowTests
             Assert.Equal(0.0, CDbl(Slot(form, kind, 16)(9)))
         Next
         Assert.Equal(10, Chart(form, 1).Chart1.Series("Series24").Points.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AdditionPadsModuleOneWhenTheAddedModuleIsLonger()
+        WriteLog(LogName(2, "LineR"), Shots(2, 5))
+        Dim form As Statistics = OpenLog(WriteLog(LogName(1, "LineR"), Shots(1, 3)))
+        Click(form, "AdditionToolStripMenuItem_Click")
+        Assert.Equal(2, form.modulecount)
+        Assert.Equal(5, form.shotlogcount)
+        Assert.Equal({102.0, 100.0, 102.0, 0.0, 0.0}, Slot(form, "PkPrs", 1).Cast(Of Double))
+        Assert.Equal({2015.0, 2015, 2015, 2015, 2015}, Slot(form, "PkPrs", 10).Cast(Of Double))
     End Sub
 
     <Fact>
