@@ -1,5 +1,5 @@
 ' Stand-in for Microsoft.VisualBasic.PowerPacks.Printing.PrintForm (PowerPacks is not to be had):
-' captures the window with DrawToBitmap and prints that image through a PrintDocument.
+' captures the window and prints that image through a PrintDocument.
 Imports System.ComponentModel
 Imports System.Drawing.Printing
 Imports System.Windows.Forms
@@ -25,14 +25,13 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
         Public Property PrintFileName As String
 
         Public Sub Print(ByVal printForm As Form, ByVal printFormOption As PrintOption)
-            Dim image As New Bitmap(printForm.Width, printForm.Height)
-            printForm.DrawToBitmap(image, New Rectangle(Point.Empty, printForm.Size))
-            If printFormOption = PrintOption.ClientAreaOnly Then
-                Dim origin As Point = printForm.PointToScreen(Point.Empty)
-                Dim client As New Rectangle(origin.X - printForm.Left, origin.Y - printForm.Top, printForm.ClientSize.Width, printForm.ClientSize.Height)
-                client.Intersect(New Rectangle(Point.Empty, image.Size))
-                If client.Width > 0 AndAlso client.Height > 0 Then image = image.Clone(client, image.PixelFormat)
-            End If
+            ' Mono's DrawToBitmap leaves out the child controls, so the window is taken from the screen.
+            Dim area As Rectangle = printForm.Bounds
+            If printFormOption = PrintOption.ClientAreaOnly Then area = New Rectangle(printForm.PointToScreen(Point.Empty), printForm.ClientSize)
+            Dim image As New Bitmap(area.Width, area.Height)
+            Using g As Graphics = Graphics.FromImage(image)
+                g.CopyFromScreen(area.Location, Point.Empty, area.Size)
+            End Using
             Using doc As New PrintDocument()
                 doc.DocumentName = DocumentName
                 If PrinterSettings IsNot Nothing Then doc.PrinterSettings = PrinterSettings
