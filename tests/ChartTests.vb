@@ -10,6 +10,11 @@ Public Class ChartTests
         Run(ch.Chart1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y, 0))
     End Sub
 
+    ''' <summary>A click on the row header of the chart's table.</summary>
+    Private Shared Sub SelectChannel(ByVal ch As StatisticsChartControl, ByVal row As Integer)
+        Run(ch, "DataGridViewStatistics_RowHeaderMouseClick", ch.DataGridViewStatistics, New DataGridViewCellMouseEventArgs(-1, row, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+    End Sub
+
     Private Shared Sub Key(ByVal form As Form, ByVal k As Keys)
         Run(form, "Form1_KeyDown", form, New KeyEventArgs(k))
     End Sub
@@ -40,7 +45,7 @@ Public Class ChartTests
     Public Sub ARowHeaderSelectsAChannelAndUpDownFindTheShotsOutOfTolerance()
         Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 10)))
         Dim ch As StatisticsChartControl = Chart(form, 1)
-        Run(ch, "DataGridViewStatistics_RowHeaderMouseClick", ch.DataGridViewStatistics, New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        SelectChannel(ch, 0)
         Assert.Same(ch.Chart1.Series("Series1"), ch.CurrentSeries)
         Assert.Equal(105.8, ch.Standard, 6)
         ch.CursorPositon = 1
@@ -90,7 +95,7 @@ Public Class ChartTests
     Public Sub TheAxisDialogShowsTheViewAndOkAppliesIt()
         Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 10)))
         Dim ch As StatisticsChartControl = Chart(form, 1)
-        Run(ch, "DataGridViewStatistics_RowHeaderMouseClick", ch.DataGridViewStatistics, New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        SelectChannel(ch, 0)
         Dim area = ch.Chart1.ChartAreas(0)
         area.AxisX.ScaleView.Position = 2
         area.AxisX.ScaleView.Size = 6
