@@ -317,9 +317,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         ''' <summary>Gives each series without a colour one of its own.</summary>
         Public Sub ApplyPaletteColors()
             For i As Integer = 0 To Series.Count - 1
-                If Series(i).Color.IsEmpty Then Series(i).Color = Palette(i Mod Palette.Length)
+                Series(i).Color = ColorOf(i)
             Next
         End Sub
+
+        ''' <summary>The series' own colour, else its place in the palette.</summary>
+        Private Function ColorOf(ByVal i As Integer) As Color
+            Return If(Series(i).Color.IsEmpty, Palette(i Mod Palette.Length), Series(i).Color)
+        End Function
 
         ''' <summary>Builds the ZedGraph pane of the first chart area and keeps the range it drew.</summary>
         Friend Function BuildPane() As GraphPane
@@ -341,7 +346,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 For Each p As DataPoint In s.Points
                     list.Add(p.XValue, p.YValues(0))
                 Next
-                Dim curve As LineItem = pane.AddCurve(s.Name, list, If(s.Color.IsEmpty, Palette(i Mod Palette.Length), s.Color), SymbolType.None)
+                pane.AddCurve(s.Name, list, ColorOf(i), SymbolType.None)
             Next
             area.AxisX.ApplyTo(pane.XAxis.Scale)
             area.AxisY.ApplyTo(pane.YAxis.Scale)

@@ -37,6 +37,17 @@ Public Module Dialogs
                End Sub)
     End Sub
 
+    ''' <summary>The print preview answered last by ClosePreview.</summary>
+    Public Preview As PrintPreviewDialog
+
+    Public Sub ClosePreview()
+        Preview = Nothing
+        Answer(Sub(f)
+                   Preview = CType(f, PrintPreviewDialog)
+                   f.Close()
+               End Sub)
+    End Sub
+
     Public Sub Press(ByVal buttonText As String)
         Answer(Sub(f) FindButton(f, buttonText).PerformClick())
     End Sub

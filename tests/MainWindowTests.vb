@@ -183,13 +183,9 @@ Public Class PrintTests
     <Fact>
     Public Sub PrintShowsAPreviewOfTheWindow()
         Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 3)))
-        Dim preview As PrintPreviewDialog = Nothing
-        Dialogs.Answer(Sub(f)
-                           preview = CType(f, PrintPreviewDialog)
-                           f.Close()
-                       End Sub)
+        Dialogs.ClosePreview()
         Click(form, "印刷ToolStripMenuItem_Click")
-        Assert.NotNull(preview.Document)
+        Assert.NotNull(Dialogs.Preview.Document)
         Assert.Equal(Drawing.Printing.PrintAction.PrintToPreview, form.PrintForm1.PrintAction)
     End Sub
 
