@@ -509,6 +509,17 @@ Public Class StatisticsChartControl
         End If
     End Sub
 
+    ' Mono raises no RowHeaderMouseClick for a click on a row header, only the grid's MouseClick.
+    Private Sub DataGridViewStatistics_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridViewStatistics.MouseClick
+        Dim Hit As DataGridView.HitTestInfo = DataGridViewStatistics.HitTest(e.X, e.Y)
+        If Hit.Type = DataGridViewHitTestType.RowHeader Then DataGridViewStatistics_RowHeaderMouseClick(sender, New DataGridViewCellMouseEventArgs(-1, Hit.RowIndex, e.X, e.Y, e))
+    End Sub
+
+    ' Mono raises no CurrentCellDirtyStateChanged for a check box cell, so the on/off click is committed here.
+    Private Sub DataGridViewStatistics_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewStatistics.CellContentClick
+        If e.ColumnIndex = 0 Then DataGridViewStatistics.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
     '上下限に含まれていたとき
     Public Sub NextValue(ByVal Value As Double, ByVal Value2 As Double)
         Dim YValue As Double

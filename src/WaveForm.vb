@@ -218,6 +218,10 @@ Public Class WaveForm
         Dim myFS As New FileStream(filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Dim myReader As New StreamReader(myFS, System.Text.Encoding.GetEncoding("Shift_JIS"))
         Dim alltext As String
+        ' Every module's values are added again below, so the lists start fresh as in ReadWaveForm.
+        For i As Integer = 0 To 24 Step 1
+            WaveData(i) = New ArrayList()
+        Next
 
         If Statistics.modulecount = 2 Then
 

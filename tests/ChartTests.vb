@@ -10,9 +10,18 @@ Public Class ChartTests
         Run(ch.Chart1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y, 0))
     End Sub
 
+    ''' <summary>A mouse click at a point of a table, through the grid's own mouse events.</summary>
+    Private Shared Sub ClickGrid(ByVal grid As DataGridView, ByVal x As Integer, ByVal y As Integer)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+        Run(grid, "OnMouseDown", e)
+        Run(grid, "OnMouseUp", e)
+        Run(grid, "OnMouseClick", e)
+    End Sub
+
     ''' <summary>A click on the row header of the chart's table.</summary>
     Private Shared Sub SelectChannel(ByVal ch As StatisticsChartControl, ByVal row As Integer)
-        Run(ch, "DataGridViewStatistics_RowHeaderMouseClick", ch.DataGridViewStatistics, New DataGridViewCellMouseEventArgs(-1, row, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+        Dim r = ch.DataGridViewStatistics.GetRowDisplayRectangle(row, False)
+        ClickGrid(ch.DataGridViewStatistics, ch.DataGridViewStatistics.RowHeadersWidth \ 2, r.Y + r.Height \ 2)
     End Sub
 
     Private Shared Sub Key(ByVal form As Form, ByVal k As Keys)
@@ -70,9 +79,10 @@ Public Class ChartTests
     Public Sub TheOnOffBoxHidesAndShowsAChannel()
         Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 3)))
         Dim grid As DataGridView = Chart(form, 2).DataGridViewStatistics
-        grid.Item(0, 1).Value = False
+        Dim box = grid.GetCellDisplayRectangle(0, 1, False)
+        ClickGrid(grid, box.X + box.Width \ 2, box.Y + box.Height \ 2)
         Assert.False(Chart(form, 2).Chart1.Series("Series2").Enabled)
-        grid.Item(0, 1).Value = True
+        ClickGrid(grid, box.X + box.Width \ 2, box.Y + box.Height \ 2)
         Assert.True(Chart(form, 2).Chart1.Series("Series2").Enabled)
         Assert.True(CBool(Chart(form, 2).DataGridViewStatistics.Item(0, 2).Value))
     End Sub

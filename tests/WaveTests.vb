@@ -47,14 +47,22 @@ Public Class WaveTests
 
     <Fact>
     Public Sub AfterAdditionTheModulesAreMergedIntoTheirOwnChannels()
+        Dim files(3) As String
         For m As Integer = 1 To 3
-            WriteWave(2, m, -30 + 25 * m, "LineM")
+            files(m) = WriteWave(2, m, -30 + 25 * m, "LineM")
             WriteLog(LogName(m, "LineM"), Shots(m, 3))
         Next
         Dim form As Statistics = OpenLog(Path.Combine(LogFolder, LogName(1, "LineM")))
         Click(form, "AdditionToolStripMenuItem_Click")
         Dim wave As WaveForm = WaveOfShot(form, 2)
         Assert.Equal({114.0, 124, 134, 144, 154, 164, 174, 184, 214, 224, 234, 244, 254, 264, 274, 284, 314, 324, 334, 344, 354, 364, 374, 384}, Peaks(wave))
+        ' The integral of channel 1 of each module equals that of the module's file read alone.
+        Dim rows As DataGridViewRowCollection = wave.StatisticsChartControl11.DataGridViewStatistics.Rows
+        Dim merged As Double() = {0, 8, 16}.Select(Function(r) CDbl(rows(r).Cells(7).Value)).ToArray()
+        For m As Integer = 1 To 3
+            wave.ReadWaveForm(files(m))
+            Assert.Equal(CDbl(rows(0).Cells(7).Value), merged(m - 1), 9)
+        Next
     End Sub
 
     <Fact>
