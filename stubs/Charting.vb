@@ -380,6 +380,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             BuildPane().Draw(e.Graphics)
         End Sub
 
+        ''' <summary>The arrow keys are input keys of the chart, for its cursor, not moves of the focus.</summary>
+        Protected Overrides Function IsInputKey(ByVal keyData As Keys) As Boolean
+            Select Case keyData
+                Case Keys.Left, Keys.Right, Keys.Up, Keys.Down
+                    Return True
+            End Select
+            Return MyBase.IsInputKey(keyData)
+        End Function
+
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)
             If e.Button = MouseButtons.Left Then

@@ -37,7 +37,7 @@ Public Class ChartTests
         Assert.InRange(pos, 2, 9)
         Assert.True(ch.WaveButton.Visible)
         Assert.Same(ch, form.LastSelection)
-        Key(form, Keys.Right)
+        PressKey(ch.Chart1, Keys.Right)
         For i As Integer = 1 To 10
             Assert.Equal(pos + 1, Chart(form, i).CursorPositon)
         Next
@@ -45,8 +45,8 @@ Public Class ChartTests
         Assert.StartsWith("1030/1031/1032/1033/1034/1035/1036/1037/0/", form.ToolStripStatusLabel2.Text)
         Assert.Equal(CStr(#12/15/2026 10:15:00 AM#.AddSeconds(30 * (pos + 1))), form.ToolStripStatusLabel3.Text)
         Assert.Equal(CStr(pos + 1), form.ToolStripStatusLabel4.Text)
-        Key(form, Keys.Left)
-        Key(form, Keys.Left)
+        PressKey(ch.Chart1, Keys.Left)
+        PressKey(ch.Chart1, Keys.Left)
         Assert.Equal(pos - 1, Chart(form, 1).CursorPositon)
     End Sub
 

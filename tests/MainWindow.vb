@@ -34,6 +34,13 @@ Public Module MainWindow
         Run(target, handler, If(item Is Nothing, Nothing, item.GetValue(target)), EventArgs.Empty)
     End Sub
 
+    ''' <summary>A key press on a control that first takes the focus, through its own key path as the message loop sends it.</summary>
+    Public Sub PressKey(ByVal target As Control, ByVal k As Keys)
+        target.Focus()
+        Dim m As Message = Message.Create(target.Handle, &H100, New IntPtr(k), IntPtr.Zero)
+        If Not target.PreProcessMessage(m) Then Run(target, "WndProc", m)
+    End Sub
+
     Public Function Field(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType().GetField(name, Flags).GetValue(target)
     End Function

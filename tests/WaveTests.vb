@@ -113,10 +113,10 @@ Public Class WaveTests
         WriteWave(3, 1, 1, "LineK")
         Dim form As Statistics = OpenLog(WriteLog(LogName(1, "LineK"), Shots(1, 5)))
         Dim wave As WaveForm = WaveOfShot(form, 2)
-        Run(wave, "Form1_KeyDown", wave, New KeyEventArgs(Keys.Right))
+        PressKey(wave.StatisticsChartControl11.Chart1, Keys.Right)
         Assert.Equal(3, Chart(form, 1).CursorPositon)
         Assert.Equal("all_LineK_Press_Shot3_20261215_101631_MODULE1_261215", wave.Text)
-        Run(wave, "Form1_KeyDown", wave, New KeyEventArgs(Keys.Left))
+        PressKey(wave.StatisticsChartControl11.Chart1, Keys.Left)
         Assert.Equal("all_LineK_Press_Shot2_20261215_101601_MODULE1_261215", wave.Text)
     End Sub
 
