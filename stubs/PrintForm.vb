@@ -25,12 +25,14 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
         Public Property PrintFileName As String
 
         Public Sub Print(ByVal printForm As Form, ByVal printFormOption As PrintOption)
-            ' Mono's DrawToBitmap leaves out the child controls, so the window is taken from the screen.
+            ' Mono's DrawToBitmap leaves out the child controls, so the window is taken from the screen;
+            ' only the part that lies on the screen, the rest stays blank.
             Dim area As Rectangle = printForm.Bounds
             If printFormOption = PrintOption.ClientAreaOnly Then area = New Rectangle(printForm.PointToScreen(Point.Empty), printForm.ClientSize)
             Dim image As New Bitmap(area.Width, area.Height)
+            Dim shown As Rectangle = Rectangle.Intersect(area, SystemInformation.VirtualScreen)
             Using g As Graphics = Graphics.FromImage(image)
-                g.CopyFromScreen(area.Location, Point.Empty, area.Size)
+                If Not shown.IsEmpty Then g.CopyFromScreen(shown.Location, New Point(shown.X - area.X, shown.Y - area.Y), shown.Size)
             End Using
             Using doc As New PrintDocument()
                 doc.DocumentName = DocumentName

@@ -30,6 +30,12 @@ Public Module Dialogs
         Next
     End Sub
 
+    ''' <summary>Drops the answers that no box took, so that they go to no later test's boxes.</summary>
+    Public Sub DropAnswers()
+        Answers.Clear()
+        Watch.Stop()
+    End Sub
+
     Public Sub AnswerFile(ByVal fileName As String)
         Answer(Sub(f)
                    f.ActiveControl.Text = fileName

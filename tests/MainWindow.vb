@@ -13,6 +13,7 @@ Public Module MainWindow
         Dim old As Statistics = App.MyProject.Forms.Statistics
         If old IsNot Nothing Then old.Dispose()
         Dialogs.Messages.Clear()
+        Dialogs.DropAnswers()
         Dim form As Statistics = App.MyProject.Forms.Statistics
         form.Show()
         Application.DoEvents()

@@ -183,6 +183,7 @@ Public Class PrintTests
     <Fact>
     Public Sub PrintShowsAPreviewOfTheWindow()
         Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 3)))
+        form.Left = Screen.PrimaryScreen.Bounds.Right - form.Width \ 2
         Dialogs.ClosePreview()
         Click(form, "印刷ToolStripMenuItem_Click")
         Assert.NotNull(Dialogs.Preview.Document)
