@@ -207,9 +207,9 @@ Public Class Statistics
 
 
         ' Adds a row for a leftover chart. For example, 7 visible charts in two columns give 3
-        ' full rows; 7 Mod 3 = 1, so 4 rows are used. In one column the chart count equals the row
-        ' count, so nothing is added.
-        If ChartColumnsCount Mod ChartRowsCount > 0 Then
+        ' full rows, which hold 6, so 4 rows are used; 3 charts give 1 full row and use 2. In one
+        ' column the chart count equals the row count, so nothing is added.
+        If ChartColumnsCount > ChartRowsCount * FormColumns Then
             ChartRowsCount = ChartRowsCount + 1
 
         End If
@@ -267,6 +267,8 @@ Public Class Statistics
         ' to it.
         Timer1.Enabled = False
         '表示するファイルを開く
+        ' The stream that the caller opened on the same file is replaced here, so it is closed first.
+        fs.Close()
         fs = New FileStream(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         '表示するファイルデータを読み込む
         sr = New StreamReader(fs, Encoding.GetEncoding("Shift_JIS"))
@@ -456,11 +458,11 @@ Public Class Statistics
                                 ' first. A drop in the minutes, for example from 59 to 02, counts
                                 ' as the next hour. Hours count up from 0, the value set when the
                                 ' file is opened.
-                                If CInt(str.Substring(0, 2)) < tempMM Then
+                                If CInt(Mid(str, 1, 2)) < tempMM Then
                                     temphh += 1
                                 End If
                                 DateTime.Add(CDate(FileNameDate(FileName) + " " + temphh.ToString + ":" + str))
-                                tempMM = CInt(str.Substring(0, 2))
+                                tempMM = CInt(Mid(str, 1, 2))
                             End If
 
                         Case 1 'interval
@@ -541,12 +543,12 @@ Public Class Statistics
                                 End If
                             End If
 
-                            If CInt(str.Substring(0, 2)) < tempMM Then
+                            If CInt(Mid(str, 1, 2)) < tempMM Then
                                 temphh += 1
                             End If
                             DateTime.Add(CDate(FileNameDate(FileName) + " " + temphh.ToString + ":" + str))
 
-                            tempMM = CInt(str.Substring(0, 2))
+                            tempMM = CInt(Mid(str, 1, 2))
                         End If
                     Case 1 'interval
                     Case 3
@@ -687,12 +689,12 @@ Public Class Statistics
                                 End If
                             End If
 
-                            If CInt(str.Substring(0, 2)) < tempMM Then
+                            If CInt(Mid(str, 1, 2)) < tempMM Then
                                 temphh += 1
                             End If
                             DateTime.Add(CDate(FileNameDate(FileName) + " " + temphh.ToString + ":" + str))
 
-                            tempMM = CInt(str.Substring(0, 2))
+                            tempMM = CInt(Mid(str, 1, 2))
                         End If
                     Case 1 'interval
                     Case 3
@@ -877,7 +879,7 @@ Public Class Statistics
             ' Without a previous file, the dialog starts in MMS_DATA under the user profile.
             ofd.InitialDirectory = System.Environment.GetEnvironmentVariable("USERPROFILE") + "\MMS_DATA"
         Else
-            ofd.InitialDirectory = System.IO.Path.GetFullPath(FileName)
+            ofd.InitialDirectory = System.IO.Path.GetDirectoryName(FileName)
         End If
         ofd.Filter = My.Resources.String5
         ofd.FilterIndex = 1
@@ -985,10 +987,10 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    ' With merged modules the start index is ChartCount divided by the module
-                    ' count. For example, ChartCount 30 with 3 modules starts at 10. The Double
-                    ' counter is turned back into an index with CInt.
-                    Dim chartCountminus As Double = CDbl(ChartCount) / CDbl(modulecount)
+                    ' ChartCount is the number of shots already drawn per channel, so with merged
+                    ' modules too the new points start there. The Double counter is turned back
+                    ' into an index with CInt.
+                    Dim chartCountminus As Double = CDbl(ChartCount)
 
                     ' Every chart in this branch uses the PkPrs length as its end, so the other
                     ' arrays must be at least as long as PkPrs.
@@ -1024,7 +1026,7 @@ Public Class Statistics
             If addmode And 計測ToolStripMenuItem.Checked Then
 
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount) / CDbl(modulecount)
+                    Dim chartCountminus As Double = CDbl(ChartCount)
                     For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
                         StatisticsChartControl2.Chart1.Series("Series" & i.ToString).Points.Add(PkTime(i)(CInt(k)))
                         j = CInt(k)
@@ -1054,7 +1056,7 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount) / CDbl(modulecount)
+                    Dim chartCountminus As Double = CDbl(ChartCount)
                     For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
                         StatisticsChartControl3.Chart1.Series("Series" & i.ToString).Points.Add(TsecDat(i)(CInt(k)))
                         j = CInt(k)
@@ -1085,7 +1087,7 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount) / CDbl(modulecount)
+                    Dim chartCountminus As Double = CDbl(ChartCount)
                     For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
                         StatisticsChartControl4.Chart1.Series("Series" & i.ToString).Points.Add(EjctDat(i)(CInt(k)))
                         j = CInt(k)
@@ -1110,7 +1112,7 @@ Public Class Statistics
 
 
             If 計測ToolStripMenuItem.Checked = False Then
-                For i As Integer = 1 To modulecount * 8
+                For i As Integer = 1 To 24
                     Me.StatisticsChartControl5.Chart1.Series("Series" & i.ToString).Points.Clear()
 
                 Next
@@ -1120,7 +1122,7 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount) / CDbl(modulecount)
+                    Dim chartCountminus As Double = CDbl(ChartCount)
                     For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
                         StatisticsChartControl5.Chart1.Series("Series" & i.ToString).Points.Add(IntegDat(i)(CInt(k)))
                         j = CInt(k)
@@ -1153,7 +1155,7 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount) / CDbl(modulecount)
+                    Dim chartCountminus As Double = CDbl(ChartCount)
                     For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
                         StatisticsChartControl6.Chart1.Series("Series" & i.ToString).Points.Add(IntegPkDat(i)(CInt(k)))
                         j = CInt(k)
@@ -1799,6 +1801,9 @@ Public Class Statistics
         '閉じる（ストリームも閉じてしまう）
         sr.Close()
         fs.Close()
+        sr1.Close()
+        sr2.Close()
+        If modulecount = 3 Then sr3.Close()
         Timer1.Enabled = tempStatus
 
     End Sub

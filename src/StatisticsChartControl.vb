@@ -271,6 +271,7 @@ Public Class StatisticsChartControl
             End If
             If FCursor.Position <= 0 Then
                 FCursor.Position = 1
+                CursorPositon = 1
             End If
             If FCursor.Position >= LogShotNo.Count Then
                 FCursor.Position = LogShotNo.Count
@@ -499,7 +500,7 @@ Public Class StatisticsChartControl
     End Sub
 
     Private Sub DataGridViewStatistics_RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewStatistics.RowHeaderMouseClick
-        If e.RowIndex <= Statistics.modulecount * 8 Then
+        If e.RowIndex < Statistics.modulecount * 8 Then
             CurrentSeries = Chart1.Series("Series" & (e.RowIndex + 1).ToString)
             ' Cells(5) is Sigma and Cells(2) is Avg, so the designer's column order onoff, CH,
             ' Avg, Max, Min, Sigma must be kept.

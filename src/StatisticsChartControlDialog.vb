@@ -62,10 +62,12 @@ Public Class StatisticsChartControlDialog
                 Me.NumericUpDownXmin.Maximum = CDec(.AxisX.Maximum)
                 Me.NumericUpDownXsize.Minimum = 0
                 Me.NumericUpDownXsize.Maximum = CDec(.AxisX.Maximum)
-                Me.NumericUpDownYmin.Minimum = 0
+                ' A Y axis below zero, for negative values, lowers the start's Minimum to it and
+                ' widens the size's Maximum by as much.
+                Me.NumericUpDownYmin.Minimum = CDec(Math.Min(0, .AxisY.Minimum))
                 Me.NumericUpDownYmin.Maximum = CDec(.AxisY.Maximum)
                 Me.NumericUpDownYsize.Minimum = 0
-                Me.NumericUpDownYsize.Maximum = CDec(.AxisY.Maximum)
+                Me.NumericUpDownYsize.Maximum = CDec(.AxisY.Maximum - Math.Min(0, .AxisY.Minimum))
                 ' Any comparison with NaN is false, so an unset or negative view falls back to the
                 ' full axis range.
                 If .AxisX.ScaleView.Position >= 0 And .AxisX.ScaleView.Size >= 0 Then

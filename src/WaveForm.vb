@@ -144,6 +144,8 @@ Public Class WaveForm
         Dim myFS As New FileStream(filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Dim myReader As New StreamReader(myFS, System.Text.Encoding.GetEncoding("Shift_JIS"))
         Dim alltext As String = myReader.ReadToEnd()
+        myReader.Close()
+        myFS.Close()
         tempArray = Split(alltext, vbCrLf)
         ShotNo = New ArrayList()
 
@@ -202,9 +204,6 @@ Public Class WaveForm
         StatisticsChartControl11.Filename = filename
         StatisticsChartControl11.SetShotNo(ShotNo)
 
-        myReader.Close()
-        myFS.Close()
-
 
         Me.Text = Path.GetFileNameWithoutExtension(filename)
     End Sub
@@ -223,17 +222,21 @@ Public Class WaveForm
             WaveData(i) = New ArrayList()
         Next
 
-        If Statistics.modulecount = 2 Then
+        ' The MODULE2 file of a three-module merge is merged here too, as modules 1 and 2; the
+        ' MODULE3 file then adds module 3 below.
+        If Statistics.modulecount = 2 Or filename Like "*MODULE2*" Then
 
 
             alltext = myReader.ReadToEnd()
+            myReader.Close()
+            myFS.Close()
 
             temp2array = Split(alltext, vbCrLf)
 
-            ' Row count is taken from the longer file, and both line arrays are indexed up to it.
+            ' Row count is taken from the shorter file, and both line arrays are indexed up to it.
             tempmaxlength = tempArray.Length
 
-            If tempmaxlength < temp2array.Length Then
+            If tempmaxlength > temp2array.Length Then
                 tempmaxlength = temp2array.Length
 
 
@@ -266,9 +269,8 @@ Public Class WaveForm
                 module2array = Split(temp2array(i), ",")
 
 
-                ' The column count comes from the module 2 row, and the module 1 row is read at
-                ' the same positions.
-                For i2 = 1 To module2array.Length - 1 Step 1
+                ' The column count comes from the shorter of the module 1 and module 2 rows.
+                For i2 = 1 To Math.Min(chdata.Length, module2array.Length) - 1 Step 1
 
                     If chdata(i2) = " " Or chdata(i2) = "" Then
                         chdata(i2) = "0"
@@ -321,23 +323,23 @@ Public Class WaveForm
 
             StatisticsChartControl11.SetShotNo(ShotNo)
 
-            myReader.Close()
-            myFS.Close()
-
             Me.Text = Path.GetFileNameWithoutExtension(filename)
 
         ElseIf Statistics.modulecount = 3 Then
 
             alltext = myReader.ReadToEnd()
+            myReader.Close()
+            myFS.Close()
 
             If filename Like "*MODULE2*" Then temp2array = Split(alltext, vbCrLf)
             temp3array = Split(alltext, vbCrLf)
 
             tempmaxlength = tempArray.Length
 
-            If tempmaxlength < temp2array.Length Then
+            If tempmaxlength > temp2array.Length Then
                 tempmaxlength = temp2array.Length
-            ElseIf tempmaxlength < temp3array.Length Then
+            End If
+            If tempmaxlength > temp3array.Length Then
                 tempmaxlength = temp3array.Length
 
             End If
@@ -367,9 +369,8 @@ Public Class WaveForm
                 module2array = Split(temp2array(i), ",")
                 module3array = Split(temp3array(i), ",")
 
-                ' The column count comes from the module 3 row, and the module 1 and 2 rows are
-                ' read at the same positions.
-                For i2 = 1 To module3array.Length - 1 Step 1
+                ' The column count comes from the shortest of the three modules' rows.
+                For i2 = 1 To Math.Min(chdata.Length, Math.Min(module2array.Length, module3array.Length)) - 1 Step 1
 
                     If chdata(i2) = " " Or chdata(i2) = "" Then
                         chdata(i2) = "0"
@@ -413,9 +414,6 @@ Public Class WaveForm
 
 
             StatisticsChartControl11.SetShotNo(ShotNo)
-
-            myReader.Close()
-            myFS.Close()
 
             Me.Text = Path.GetFileNameWithoutExtension(filename)
 

@@ -73,6 +73,9 @@ Public Class ChartTests
         Assert.Equal(5, ch.CursorPositon)
         Key(form, Keys.Up)
         Assert.Equal(7, ch.CursorPositon)
+        ' With one module, the ninth row (channel 9, no data) selects nothing.
+        SelectChannel(ch, 8)
+        Assert.Same(ch.Chart1.Series("Series1"), ch.CurrentSeries)
     End Sub
 
     <Fact>
@@ -132,6 +135,17 @@ Public Class ChartTests
         Run(ch, "座標軸設定ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         Assert.Equal(3.0, ch.Tolerance)
         Assert.Equal(70.0, area.AxisY.ScaleView.Size)
+
+        ' A negative value and no Y zoom: the dialog shows the whole Y axis.
+        ch = Chart(OpenLog(WriteLog(LogName(1), Shots(1, 3).Concat({Line("2026/12/15 10:20:00", 4, 1, -50)}))), 1)
+        Dim y As Decimal() = Nothing
+        Dialogs.Answer(Sub(f)
+                           y = {"Ymin", "Ysize"}.Select(Function(n) CType(f.Controls.Find("NumericUpDown" & n, True)(0), NumericUpDown).Value).ToArray()
+                           CType(f.CancelButton, Button).PerformClick()
+                       End Sub)
+        Run(ch, "座標軸設定ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        area = ch.Chart1.ChartAreas(0)
+        Assert.Equal(New Decimal() {CDec(area.AxisY.Minimum), CDec(area.AxisY.Maximum - area.AxisY.Minimum)}, y)
     End Sub
 
 End Class

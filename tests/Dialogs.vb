@@ -30,10 +30,11 @@ Public Module Dialogs
         Next
     End Sub
 
-    ''' <summary>Drops the answers that no box took, so that they go to no later test's boxes.</summary>
+    ''' <summary>Drops the answers that no box took, so that they go to no later test's boxes, and lets a box shown again be answered.</summary>
     Public Sub DropAnswers()
         Answers.Clear()
         Watch.Stop()
+        lastAnswered = Nothing
     End Sub
 
     Public Sub AnswerFile(ByVal fileName As String)

@@ -27,11 +27,16 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub OnlyLinesOfExactly110FieldsAreReadAndBlankOrStarsReadAsZero()
-        Dim blanks As String() = Line("2026/12/15 10:20:00", 3, 1, 100).Split(","c)
+        Dim blanks As String() = Line("", 3, 1, 100).Split(","c)
         blanks(15) = ""
         blanks(16) = "*******"
-        Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 2).Concat({Line("2026/12/15 10:20:00", 9, 1, 100) & ",extra", String.Join(",", blanks)})))
+        Dim form As Statistics = Open()
+        Dialogs.AnswerFile(WriteLog(LogName(1), Shots(1, 2).Concat({Line("2026/12/15 10:20:00", 9, 1, 100) & ",extra", String.Join(",", blanks)})))
+        Dialogs.Press("Yes")
+        Click(form, "トレンドToolStripMenuItem_Click")
         Assert.Equal(New Object() {1, 2, 3}, CType(Field(form, "ShotNo"), ArrayList).ToArray())
+        ' A blank time reads as minute 0 of the file name's date.
+        Assert.Equal(#12/15/2026#, CType(Field(form, "DateTime"), ArrayList)(2))
         Assert.Equal(0.0, Slot(form, "PkPrs", 2)(2))
         Assert.Equal(0.0, Slot(form, "PkPrs", 3)(2))
         Assert.Equal(1017.0, Slot(form, "PkPrs", 4)(2))
@@ -89,6 +94,11 @@ Public Class MainWindowTests
             Assert.Equal(0.0, CDbl(Slot(form, kind, 16)(9)))
         Next
         Assert.Equal(10, Chart(form, 1).Chart1.Series("Series24").Points.Count)
+        ' A single module opened next leaves no merged points, in the integral chart too.
+        Dialogs.DropAnswers()
+        Dialogs.AnswerFile(Path.Combine(LogFolder, LogName(1)))
+        Click(form, "トレンドToolStripMenuItem_Click")
+        Assert.Equal(0, Chart(form, 5).Chart1.Series("Series24").Points.Count)
     End Sub
 
     <Fact>
@@ -140,6 +150,11 @@ Public Class MainWindowTests
         Assert.Equal(6, Slot(form, "PkPrs", 9).Count)
         Assert.Equal(3017.0, Slot(form, "PkPrs", 20)(5))
         Assert.Equal(3102.0, Slot(form, "IntegAtSection", 17)(5))
+        ' Each shot is drawn once, and every module's log is closed after each read.
+        Assert.Equal(6, Chart(form, 1).Chart1.Series("Series9").Points.Count)
+        For Each name As String In {"fs1", "fs2", "fs3"}
+            Assert.False(CType(Field(form, name), FileStream).CanRead)
+        Next
     End Sub
 
     <Fact>

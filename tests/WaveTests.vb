@@ -52,6 +52,10 @@ Public Class WaveTests
             files(m) = WriteWave(2, m, -30 + 25 * m, "LineM")
             WriteLog(LogName(m, "LineM"), Shots(m, 3))
         Next
+        ' Module 1 ends on a short row and module 2 has a row more: only what all hold is merged.
+        IO.File.AppendAllText(files(1), vbCrLf & "0.01,1")
+        IO.File.AppendAllText(files(2), vbCrLf & "0.01,1,1,1,1,1,1,1,1" & vbCrLf & "0.012,0,0,0,0,0,0,0,0")
+        IO.File.AppendAllText(files(3), vbCrLf & "0.01,1,1,1,1,1,1,1,1")
         Dim form As Statistics = OpenLog(Path.Combine(LogFolder, LogName(1, "LineM")))
         Click(form, "AdditionToolStripMenuItem_Click")
         Dim wave As WaveForm = WaveOfShot(form, 2)
@@ -63,6 +67,16 @@ Public Class WaveTests
             wave.ReadWaveForm(files(m))
             Assert.Equal(CDbl(rows(0).Cells(7).Value), merged(m - 1), 9)
         Next
+
+        ' Without a module 3 waveform, channels 17-24 stay empty.
+        WriteWave(3, 1, 0, "LineM")
+        WriteWave(3, 2, 0, "LineM")
+        Dialogs.Press("OK")
+        WaveOfShot(form, 3)
+        Assert.Equal(App.Resources.String10, Dialogs.Messages.Single())
+        Assert.Equal(224.0, Peaks(wave)(9))
+        Assert.Equal(-1.0, Peaks(wave)(16))
+        Assert.Equal(0, wave.StatisticsChartControl11.Chart1.Series("Series17").Points.Count)
     End Sub
 
     <Fact>
