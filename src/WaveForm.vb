@@ -331,7 +331,6 @@ Public Class WaveForm
             myReader.Close()
             myFS.Close()
 
-            If filename Like "*MODULE2*" Then temp2array = Split(alltext, vbCrLf)
             temp3array = Split(alltext, vbCrLf)
 
             tempmaxlength = tempArray.Length
