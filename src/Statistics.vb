@@ -79,17 +79,17 @@ Public Class Statistics
     ''' </summary>
     Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Console.Write(e.KeyValue)
-        Select Case e.KeyValue
-            Case 37
+        Select Case e.KeyCode
+            Case Keys.Left
                 Button1_Click(LastSelection, e)
                 e.SuppressKeyPress = True
-            Case 39
+            Case Keys.Right
                 Button2_Click(LastSelection, e)
                 e.SuppressKeyPress = True
-            Case 40
+            Case Keys.Down
                 Button3_Click(LastSelection, e)
                 e.SuppressKeyPress = True
-            Case 38
+            Case Keys.Up
                 Button4_Click(LastSelection, e)
                 e.SuppressKeyPress = True
         End Select

@@ -26,21 +26,20 @@ Public Class WaveForm
 
     End Sub
     Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        Dim keyValue As Integer = e.KeyValue
-        Console.Write(keyValue)
-        Select Case keyValue
-            Case 37 '←
+        Console.Write(e.KeyValue)
+        Select Case e.KeyCode
+            Case Keys.Left
                 ' Arrow keys drive the Statistics window's step buttons on its last selected
                 ' chart, then refresh the waveform through WaveButton_Click.
                 Statistics.Button1_Click(Statistics.LastSelection, e)
                 Statistics.StatisticsChartControl1.WaveButton_Click()
-            Case 39 '→
+            Case Keys.Right
                 Statistics.Button2_Click(Statistics.LastSelection, e)
                 Statistics.StatisticsChartControl1.WaveButton_Click()
-            Case 40 '↓
+            Case Keys.Down
                 Statistics.Button3_Click(Statistics.LastSelection, e)
                 Statistics.StatisticsChartControl1.WaveButton_Click()
-            Case 38 '↑
+            Case Keys.Up
                 Statistics.Button4_Click(Statistics.LastSelection, e)
                 Statistics.StatisticsChartControl1.WaveButton_Click()
         End Select
