@@ -91,7 +91,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl1
         '
-        Me.StatisticsChartControl1.CursorPositon = 1
+        Me.StatisticsChartControl1.CursorPosition = 1
         Me.StatisticsChartControl1.Filename = Nothing
         Me.StatisticsChartControl1.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl1, "StatisticsChartControl1")
@@ -99,7 +99,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl2
         '
-        Me.StatisticsChartControl2.CursorPositon = 1
+        Me.StatisticsChartControl2.CursorPosition = 1
         Me.StatisticsChartControl2.Filename = Nothing
         Me.StatisticsChartControl2.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl2, "StatisticsChartControl2")
@@ -107,7 +107,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl3
         '
-        Me.StatisticsChartControl3.CursorPositon = 1
+        Me.StatisticsChartControl3.CursorPosition = 1
         Me.StatisticsChartControl3.Filename = Nothing
         Me.StatisticsChartControl3.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl3, "StatisticsChartControl3")
@@ -115,7 +115,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl4
         '
-        Me.StatisticsChartControl4.CursorPositon = 1
+        Me.StatisticsChartControl4.CursorPosition = 1
         Me.StatisticsChartControl4.Filename = Nothing
         Me.StatisticsChartControl4.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl4, "StatisticsChartControl4")
@@ -123,7 +123,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl5
         '
-        Me.StatisticsChartControl5.CursorPositon = 1
+        Me.StatisticsChartControl5.CursorPosition = 1
         Me.StatisticsChartControl5.Filename = Nothing
         Me.StatisticsChartControl5.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl5, "StatisticsChartControl5")
@@ -131,7 +131,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl6
         '
-        Me.StatisticsChartControl6.CursorPositon = 1
+        Me.StatisticsChartControl6.CursorPosition = 1
         Me.StatisticsChartControl6.Filename = Nothing
         Me.StatisticsChartControl6.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl6, "StatisticsChartControl6")
@@ -139,7 +139,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl7
         '
-        Me.StatisticsChartControl7.CursorPositon = 1
+        Me.StatisticsChartControl7.CursorPosition = 1
         Me.StatisticsChartControl7.Filename = Nothing
         Me.StatisticsChartControl7.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl7, "StatisticsChartControl7")
@@ -147,7 +147,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl8
         '
-        Me.StatisticsChartControl8.CursorPositon = 1
+        Me.StatisticsChartControl8.CursorPosition = 1
         Me.StatisticsChartControl8.Filename = Nothing
         Me.StatisticsChartControl8.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl8, "StatisticsChartControl8")
@@ -155,7 +155,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl9
         '
-        Me.StatisticsChartControl9.CursorPositon = 1
+        Me.StatisticsChartControl9.CursorPosition = 1
         Me.StatisticsChartControl9.Filename = Nothing
         Me.StatisticsChartControl9.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl9, "StatisticsChartControl9")
@@ -163,7 +163,7 @@ Partial Class Statistics
         '
         'StatisticsChartControl10
         '
-        Me.StatisticsChartControl10.CursorPositon = 1
+        Me.StatisticsChartControl10.CursorPosition = 1
         Me.StatisticsChartControl10.Filename = Nothing
         Me.StatisticsChartControl10.IntervalX = 0
         resources.ApplyResources(Me.StatisticsChartControl10, "StatisticsChartControl10")

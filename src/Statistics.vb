@@ -70,7 +70,7 @@ Public Class Statistics
     Dim shotmaxcount As Integer
     Dim rfd As String
     Private replacemodulenumber As Integer = 2
-    Private Measuremoduleumber As Integer = 1
+    Private MeasureModuleNumber As Integer = 1
 
     ''' <summary>
     ''' KeyPreview is on, so the form sees the arrow keys first. Left and right move the cursor;
@@ -219,9 +219,9 @@ Public Class Statistics
         ' one row. For example, a form 680 high with 7 rows gives 97 per row, so 6 rows of 113 are
         ' used.
         For i As Integer = 1 To ChartRowsCount - 1
-            Dim ChartHeigt As Double = CDbl(Me.Height / ChartRowsCount)
+            Dim ChartHeight As Double = CDbl(Me.Height / ChartRowsCount)
 
-            If ChartHeigt >= MinimumHeight Then
+            If ChartHeight >= MinimumHeight Then
                 Exit For
             End If
 
@@ -641,7 +641,7 @@ Public Class Statistics
     End Sub
 
     ''' <summary>
-    ''' Uses the same mapping as AddDataLineRead, but takes the module from Measuremoduleumber,
+    ''' Uses the same mapping as AddDataLineRead, but takes the module from MeasureModuleNumber,
     ''' which the caller sets before each line.
     ''' </summary>
     Private Sub AddDataLineMeasureRead(ByVal line As String)
@@ -651,9 +651,9 @@ Public Class Statistics
         Dim temp2 As Array = Nothing
 
 
-        If Measuremoduleumber = 1 Then
+        If MeasureModuleNumber = 1 Then
             temp1 = Split(line, ",")
-        ElseIf Measuremoduleumber = 2 Then
+        ElseIf MeasureModuleNumber = 2 Then
             temp2 = Split(line, ",")
         End If
 
@@ -664,9 +664,9 @@ Public Class Statistics
 
             For index1 As Integer = 0 To 109
                 Dim str As String = temp(index1)
-                If Measuremoduleumber = 1 Then
+                If MeasureModuleNumber = 1 Then
                     str = temp1(index1)
-                ElseIf Measuremoduleumber = 2 Then
+                ElseIf MeasureModuleNumber = 2 Then
                     str = temp2(index1)
                 End If
                 If Trim(str) = "" Or str = "*******" Then
@@ -700,83 +700,83 @@ Public Class Statistics
                     Case 3
                         ShotNo.Add(CInt(str))
                     Case 14 To 21
-                        If Measuremoduleumber = 1 Then
+                        If MeasureModuleNumber = 1 Then
                             PkPrs(index1 - 13).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 2 Then
+                        ElseIf MeasureModuleNumber = 2 Then
                             PkPrs(index1 - 5).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 3 Then
+                        ElseIf MeasureModuleNumber = 3 Then
                             PkPrs(index1 + 3).Add(CDbl(str))
                         End If
 
                     Case 22 To 29
-                        If Measuremoduleumber = 1 Then
+                        If MeasureModuleNumber = 1 Then
                             PkTime(index1 - 21).Add(CDbl(str))
 
-                        ElseIf Measuremoduleumber = 2 Then
+                        ElseIf MeasureModuleNumber = 2 Then
                             PkTime(index1 - 13).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 3 Then
+                        ElseIf MeasureModuleNumber = 3 Then
                             PkTime(index1 - 5).Add(CDbl(str))
                         End If
 
                     Case 30 To 37
-                        If Measuremoduleumber = 1 Then
+                        If MeasureModuleNumber = 1 Then
                             TsecDat(index1 - 29).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 2 Then
+                        ElseIf MeasureModuleNumber = 2 Then
                             TsecDat(index1 - 21).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 3 Then
+                        ElseIf MeasureModuleNumber = 3 Then
                             TsecDat(index1 - 13).Add(CDbl(str))
                         End If
 
 
                     Case 38 To 45
-                        If Measuremoduleumber = 1 Then
+                        If MeasureModuleNumber = 1 Then
                             EjctDat(index1 - 37).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 2 Then
+                        ElseIf MeasureModuleNumber = 2 Then
                             EjctDat(index1 - 29).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 3 Then
+                        ElseIf MeasureModuleNumber = 3 Then
                             EjctDat(index1 - 21).Add(CDbl(str))
                         End If
 
                     Case 46 To 53
-                        If Measuremoduleumber = 1 Then
+                        If MeasureModuleNumber = 1 Then
                             IntegDat(index1 - 45).Add(CInt(str))
-                        ElseIf Measuremoduleumber = 2 Then
+                        ElseIf MeasureModuleNumber = 2 Then
                             IntegDat(index1 - 37).Add(CInt(str))
-                        ElseIf Measuremoduleumber = 3 Then
+                        ElseIf MeasureModuleNumber = 3 Then
                             IntegDat(index1 - 29).Add(CInt(str))
 
                         End If
 
 
                     Case 54 To 61
-                        If Measuremoduleumber = 1 Then
+                        If MeasureModuleNumber = 1 Then
                             IntegPkDat(index1 - 53).Add(CInt(str))
-                        ElseIf Measuremoduleumber = 2 Then
+                        ElseIf MeasureModuleNumber = 2 Then
                             IntegPkDat(index1 - 45).Add(CInt(str))
-                        ElseIf Measuremoduleumber = 3 Then
+                        ElseIf MeasureModuleNumber = 3 Then
                             IntegPkDat(index1 - 37).Add(CInt(str))
                         End If
 
                     Case 86 To 93
-                        If Measuremoduleumber = 1 Then
+                        If MeasureModuleNumber = 1 Then
                             Avrg(index1 - 85).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 2 Then
+                        ElseIf MeasureModuleNumber = 2 Then
                             Avrg(index1 - 77).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 3 Then
+                        ElseIf MeasureModuleNumber = 3 Then
                             Avrg(index1 - 69).Add(CDbl(str))
                         End If
 
                     Case 94 To 101
-                        If Measuremoduleumber = 1 Then
+                        If MeasureModuleNumber = 1 Then
                             AvrgAtSection(index1 - 93).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 2 Then
+                        ElseIf MeasureModuleNumber = 2 Then
                             AvrgAtSection(index1 - 85).Add(CDbl(str))
-                        ElseIf Measuremoduleumber = 3 Then
+                        ElseIf MeasureModuleNumber = 3 Then
                             AvrgAtSection(index1 - 77).Add(CDbl(str))
                         End If
 
                     Case 102 To 109
-                        IntegAtSection(index1 - 101 + (Measuremoduleumber - 1) * 8).Add(CDbl(str))
+                        IntegAtSection(index1 - 101 + (MeasureModuleNumber - 1) * 8).Add(CDbl(str))
                 End Select
             Next index1
         End If
@@ -1387,10 +1387,10 @@ Public Class Statistics
             Next
             ToolStripStatusLabel2.Text = tempstr
 
-            ' CursorPositon counts from 1 (the designer sets 1), so one is subtracted to index the
+            ' CursorPosition counts from 1 (the designer sets 1), so one is subtracted to index the
             ' shot lists.
-            ToolStripStatusLabel3.Text = DateTime(.CursorPositon - 1)
-            ToolStripStatusLabel4.Text = ShotNo(.CursorPositon - 1)
+            ToolStripStatusLabel3.Text = DateTime(.CursorPosition - 1)
+            ToolStripStatusLabel4.Text = ShotNo(.CursorPosition - 1)
 
 
         End With
@@ -1405,12 +1405,12 @@ Public Class Statistics
 
             ' IntervalX is 1 after a file is read, so each press moves one shot. With Connection
             ' set, every chart gets the same position.
-            .CursorPositon -= LastSelection.IntervalX
+            .CursorPosition -= LastSelection.IntervalX
             If Connection Then
 
                 For i As Integer = 1 To 10
-                    CType(Me.FlowLayoutPanel1.Controls("StatisticsChartControl" & i), StatisticsChartControl).CursorPositon = _
-                    LastSelection.CursorPositon
+                    CType(Me.FlowLayoutPanel1.Controls("StatisticsChartControl" & i), StatisticsChartControl).CursorPosition = _
+                    LastSelection.CursorPosition
 
                 Next
             End If
@@ -1425,13 +1425,13 @@ Public Class Statistics
 
         With LastSelection
 
-            .CursorPositon += LastSelection.IntervalX
+            .CursorPosition += LastSelection.IntervalX
 
             If Connection Then
 
                 For i As Integer = 1 To 10
-                    CType(Me.FlowLayoutPanel1.Controls("StatisticsChartControl" & i), StatisticsChartControl).CursorPositon = _
-                    LastSelection.CursorPositon
+                    CType(Me.FlowLayoutPanel1.Controls("StatisticsChartControl" & i), StatisticsChartControl).CursorPosition = _
+                    LastSelection.CursorPosition
                 Next
             End If
 
@@ -1683,7 +1683,7 @@ Public Class Statistics
 
                 line1 = sr1.ReadLine()
                 If InStr(line1, "MMS Manager started") = 0 And InStr(line1, "Time") = 0 And InStr(line1, "System configuration") = 0 And InStr(line1, "[") = 0 Then
-                    Measuremoduleumber = 1
+                    MeasureModuleNumber = 1
                     AddDataLineMeasureRead(line1)
 
 
@@ -1691,7 +1691,7 @@ Public Class Statistics
 
                 line2 = sr2.ReadLine()
                 If InStr(line2, "MMS Manager started") = 0 And InStr(line2, "Time") = 0 And InStr(line2, "System configuration") = 0 And InStr(line2, "[") = 0 Then
-                    Measuremoduleumber = 2
+                    MeasureModuleNumber = 2
                     AddDataLineMeasureRead(line2)
 
                 End If
@@ -1699,7 +1699,7 @@ Public Class Statistics
                 ' The third log is read only when three modules are merged.
                 If modulecount = 3 Then line3 = sr3.ReadLine()
                 If modulecount = 3 And InStr(line3, "MMS Manager started") = 0 And InStr(line3, "Time") = 0 And InStr(line3, "System configuration") = 0 And InStr(line3, "[") = 0 Then
-                    Measuremoduleumber = 3
+                    MeasureModuleNumber = 3
                     AddDataLineMeasureRead(line3)
                 End If
 

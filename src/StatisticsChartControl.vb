@@ -267,22 +267,22 @@ Public Class StatisticsChartControl
             ' Positions strictly inside the log are stored directly. The clamps below pull the
             ' cursor back to 1 or to the last shot.
             If FCursor.Position > 0 And FCursor.Position < LogShotNo.Count Then
-                ChartCursorPositon = FCursor.Position
+                ChartCursorPosition = FCursor.Position
             End If
             If FCursor.Position <= 0 Then
                 FCursor.Position = 1
-                CursorPositon = 1
+                CursorPosition = 1
             End If
             If FCursor.Position >= LogShotNo.Count Then
                 FCursor.Position = LogShotNo.Count
-                CursorPositon = LogShotNo.Count
+                CursorPosition = LogShotNo.Count
             End If
 
             ' In add mode the cursor may not go past Statistics.shotlogcount, even if the series
             ' hold more points.
             If FCursor.Position >= Statistics.shotlogcount And Statistics.addmode = True Then
                 FCursor.Position = Statistics.shotlogcount
-                CursorPositon = Statistics.shotlogcount
+                CursorPosition = Statistics.shotlogcount
             End If
             ' The Y marker is moved before listeners are told, so they see it already on the new
             ' shot's value.
@@ -306,7 +306,7 @@ Public Class StatisticsChartControl
                 Else
                     ' The cursor position is 1-based, hence the - 1. Channels are read in order,
                     ' and reading stops at the first series with no points.
-                    ChartValue(CH) = Chart1.Series("Series" & CH).Points.Item(CursorPositon - 1).YValues(0)
+                    ChartValue(CH) = Chart1.Series("Series" & CH).Points.Item(CursorPosition - 1).YValues(0)
                 End If
             Next
             Return ChartValue
@@ -315,45 +315,45 @@ Public Class StatisticsChartControl
 
 
     Private ChartValue(24) As Double
-    Private ChartCursorPositon As Integer
+    Private ChartCursorPosition As Integer
 
     'カーソルの位置
     'IO*******************************************************************
 
-    Public Property CursorPositon() As Integer
+    Public Property CursorPosition() As Integer
         Get
-            Return ChartCursorPositon
+            Return ChartCursorPosition
         End Get
         Set(ByVal Value As Integer)
             ' With no log file loaded, the cursor is held at shot 1.
             If Filename <> "" Then
                 If Value > 0 And Value < LogShotNo.Count Then
-                    ChartCursorPositon = Value
+                    ChartCursorPosition = Value
                 ElseIf Value < 0 Then
-                    ChartCursorPositon = 1
+                    ChartCursorPosition = 1
                     If FCursor.Position >= Statistics.shotlogcount And Statistics.addmode = True Then
                         FCursor.Position = Statistics.shotlogcount
                     End If
                 ElseIf Value >= LogShotNo.Count Then
-                    ChartCursorPositon = LogShotNo.Count
+                    ChartCursorPosition = LogShotNo.Count
                 End If
-                FCursor.Position = ChartCursorPositon
+                FCursor.Position = ChartCursorPosition
             Else
-                ChartCursorPositon = 1
+                ChartCursorPosition = 1
             End If
             MarkerUpdate()
 
         End Set
     End Property
 
-    Private Sub CursorPositonY()
+    Private Sub CursorPositionY()
 
     End Sub
     Private Sub MarkerUpdate()
         If Filename <> "" And CurrentSeries IsNot Nothing Then
             ' The horizontal cursor is placed on the selected channel's value at the current shot.
-            ' This needs CursorPositon to be 1 or more.
-            Chart1.ChartAreas(0).CursorY.Position = CurrentSeries.Points(CursorPositon - 1).YValues(0)
+            ' This needs CursorPosition to be 1 or more.
+            Chart1.ChartAreas(0).CursorY.Position = CurrentSeries.Points(CursorPosition - 1).YValues(0)
         End If
     End Sub
 #End Region
@@ -446,13 +446,13 @@ Public Class StatisticsChartControl
 
         ' id is the 1-based cursor position, so the shot number and time come from index id - 1.
         Dim ShotNumber As Integer = LogShotNo.Item(id - 1)
-        Dim OrigineTime As Date = LogDateTime.Item(id - 1)
+        Dim ShotTime As Date = LogDateTime.Item(id - 1)
         Dim WaveNewFilename As String = "参照ファイル名"
-        Dim WaveFileDir As String = String.Format("{0:yyyy_MM}", OrigineTime)
-        Dim WaveFileNewDir As String = String.Format("{0:yyyy_MM_dd}", OrigineTime)
-        Dim WaveDateTime As String = String.Format("{0:yyyyMMdd}", OrigineTime)
+        Dim WaveFileDir As String = String.Format("{0:yyyy_MM}", ShotTime)
+        Dim WaveFileNewDir As String = String.Format("{0:yyyy_MM_dd}", ShotTime)
+        Dim WaveDateTime As String = String.Format("{0:yyyyMMdd}", ShotTime)
         Dim WaveTime() As String = LogFileBody.Split("M"c)
-        Dim WaveOnlyTime As String = String.Format("{0:HHmmss}", OrigineTime.AddSeconds(AddSeconds))
+        Dim WaveOnlyTime As String = String.Format("{0:HHmmss}", ShotTime.AddSeconds(AddSeconds))
 
         If Not Statistics.addmode Then
             ' Example for that body, shot 12 and offset +3 s: "all_B_C_Shot12_<yyyyMMdd>_<HHmmss
@@ -477,7 +477,7 @@ Public Class StatisticsChartControl
         Next
         Dim LogFileExtension As String = SplitLogFilename(SplitLogFilename.Length - 1)
         Dim ShotNumber As Integer = LogShotNo.Item(id - 1)
-        Dim OrigineTime As Date = LogDateTime.Item(id - 1)
+        Dim ShotTime As Date = LogDateTime.Item(id - 1)
         ' The search folder is the log folder plus "_" and characters 6 to 7 of the last name
         ' part, which therefore needs at least 8 characters. Subfolders are searched, and the
         ' first match is returned.
@@ -530,10 +530,10 @@ Public Class StatisticsChartControl
             ' and + 1 turns the index back into a position. Example: cursor 5, Value 100, Value2
             ' 2, first y of 103 at index 7 gives cursor 8. If nothing is out of range, the cursor
             ' stays where it is.
-            For FPositon As Integer = FCursor.Position To LogShotNo.Count - 1
-                YValue = CurrentSeries.points(FPositon).yvalues(0)
+            For pointIndex As Integer = FCursor.Position To LogShotNo.Count - 1
+                YValue = CurrentSeries.points(pointIndex).yvalues(0)
                 If Math.Abs(YValue - Value) > Value2 Then
-                    CursorPositon = FPositon + 1
+                    CursorPosition = pointIndex + 1
                     RaiseEvent CursorPositionChanged(Me, Nothing)
                     Exit For
                 Else
@@ -548,10 +548,10 @@ Public Class StatisticsChartControl
         If Filename <> "" And CurrentSeries IsNot Nothing Then
             ' Position - 2 is the 0-based index of the shot before the cursor. The scan runs back
             ' to the first shot.
-            For FPositon As Integer = CInt(FCursor.Position - 2) To 0 Step -1
-                YValue = CurrentSeries.points(FPositon).yvalues(0)
+            For pointIndex As Integer = CInt(FCursor.Position - 2) To 0 Step -1
+                YValue = CurrentSeries.points(pointIndex).yvalues(0)
                 If Math.Abs(YValue - Value) > Value2 Then
-                    CursorPositon = FPositon + 1
+                    CursorPosition = pointIndex + 1
                     RaiseEvent CursorPositionChanged(Me, Nothing)
                     Exit For
                 Else

@@ -94,7 +94,7 @@ Partial Class WaveForm
         '
         resources.ApplyResources(Me.StatisticsChartControl11, "StatisticsChartControl11")
         Me.StatisticsChartControl11.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
-        Me.StatisticsChartControl11.CursorPositon = 1
+        Me.StatisticsChartControl11.CursorPosition = 1
         Me.StatisticsChartControl11.Filename = Nothing
         Me.StatisticsChartControl11.IntervalX = 0
         Me.StatisticsChartControl11.Name = "StatisticsChartControl11"

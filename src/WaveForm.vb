@@ -473,7 +473,7 @@ Public Class WaveForm
             End With
         End If
 
-        Console.WriteLine(Me.StatisticsChartControl11.CursorPositon)
+        Console.WriteLine(Me.StatisticsChartControl11.CursorPosition)
 
         If waveformaccess = True Then
 
@@ -500,9 +500,9 @@ Public Class WaveForm
             waveformaccess = True
             ' Turning display on steps the cursor back one interval. For example, 2.0 with
             ' IntervalX 0.5 becomes 1.5, and chart 1 on Statistics is set to match.
-            Statistics.LastSelection.CursorPositon = Statistics.LastSelection.CursorPositon - Statistics.LastSelection.IntervalX
+            Statistics.LastSelection.CursorPosition = Statistics.LastSelection.CursorPosition - Statistics.LastSelection.IntervalX
 
-            CType(Statistics.FlowLayoutPanel1.Controls("StatisticsChartControl" & CStr(1)), StatisticsChartControl).CursorPositon = Statistics.LastSelection.CursorPositon
+            CType(Statistics.FlowLayoutPanel1.Controls("StatisticsChartControl" & CStr(1)), StatisticsChartControl).CursorPosition = Statistics.LastSelection.CursorPosition
             ChartValueStatusUpdate(Statistics.LastSelection)
             値表示ToolStripMenuItem.Text = My.Resources.値非表示
         Else

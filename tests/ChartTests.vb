@@ -33,13 +33,13 @@ Public Class ChartTests
         Dim form As Statistics = OpenLog(WriteLog(LogName(1), Shots(1, 10)))
         Dim ch As StatisticsChartControl = Chart(form, 3)
         Mouse(ch, ch.Chart1.Width \ 2, ch.Chart1.Width \ 2)
-        Dim pos As Integer = ch.CursorPositon
+        Dim pos As Integer = ch.CursorPosition
         Assert.InRange(pos, 2, 9)
         Assert.True(ch.WaveButton.Visible)
         Assert.Same(ch, form.LastSelection)
         PressKey(ch.Chart1, Keys.Right)
         For i As Integer = 1 To 10
-            Assert.Equal(pos + 1, Chart(form, i).CursorPositon)
+            Assert.Equal(pos + 1, Chart(form, i).CursorPosition)
         Next
         Assert.Equal(App.Resources.t秒後圧力値, form.ToolStripStatusLabel1.Text)
         Assert.StartsWith("1030/1031/1032/1033/1034/1035/1036/1037/0/", form.ToolStripStatusLabel2.Text)
@@ -47,7 +47,7 @@ Public Class ChartTests
         Assert.Equal(CStr(pos + 1), form.ToolStripStatusLabel4.Text)
         PressKey(ch.Chart1, Keys.Left)
         PressKey(ch.Chart1, Keys.Left)
-        Assert.Equal(pos - 1, Chart(form, 1).CursorPositon)
+        Assert.Equal(pos - 1, Chart(form, 1).CursorPosition)
     End Sub
 
     <Fact>
@@ -57,22 +57,22 @@ Public Class ChartTests
         SelectChannel(ch, 0)
         Assert.Same(ch.Chart1.Series("Series1"), ch.CurrentSeries)
         Assert.Equal(105.8, ch.Standard, 6)
-        ch.CursorPositon = 1
+        ch.CursorPosition = 1
         Key(form, Keys.Up)
-        Assert.Equal(7, ch.CursorPositon)
+        Assert.Equal(7, ch.CursorPosition)
         Assert.Equal(150.0, ch.Chart1.ChartAreas(0).CursorY.Position)
         Key(form, Keys.Up)
-        Assert.Equal(7, ch.CursorPositon)
-        ch.CursorPositon = 10
+        Assert.Equal(7, ch.CursorPosition)
+        ch.CursorPosition = 10
         Key(form, Keys.Down)
-        Assert.Equal(7, ch.CursorPositon)
+        Assert.Equal(7, ch.CursorPosition)
         ' With the standard 100 and tolerance 1 of the axis dialog, 102 is out too.
         ch.Standard = 100
         ch.Tolerance = 1
         Key(form, Keys.Down)
-        Assert.Equal(5, ch.CursorPositon)
+        Assert.Equal(5, ch.CursorPosition)
         Key(form, Keys.Up)
-        Assert.Equal(7, ch.CursorPositon)
+        Assert.Equal(7, ch.CursorPosition)
         ' With one module, the ninth row (channel 9, no data) selects nothing.
         SelectChannel(ch, 8)
         Assert.Same(ch.Chart1.Series("Series1"), ch.CurrentSeries)

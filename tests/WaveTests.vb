@@ -11,7 +11,7 @@ Public Class WaveTests
 
     ''' <summary>Opens the log, puts the cursor of chart 1 on the shot and presses its wave button.</summary>
     Private Shared Function WaveOfShot(ByVal form As Statistics, ByVal shot As Integer) As WaveForm
-        Chart(form, 1).CursorPositon = shot
+        Chart(form, 1).CursorPosition = shot
         Chart(form, 1).WaveButton_Click()
         Return SharedWaveWindow()
     End Function
@@ -114,7 +114,7 @@ Public Class WaveTests
         Click(wave, "値表示ToolStripMenuItem_Click")
         Assert.True(wave.waveformaccess)
         Assert.Equal(App.Resources.値非表示, wave.値表示ToolStripMenuItem.Text)
-        Assert.Equal(3, form.LastSelection.CursorPositon)
+        Assert.Equal(3, form.LastSelection.CursorPosition)
         Assert.StartsWith("102/1015/1016/1017/1018/1019/1020/1021/0/", wave.ToolStripStatusLabel1.Text)
         Click(wave, "値表示ToolStripMenuItem_Click")
         Assert.False(wave.waveformaccess)
@@ -128,7 +128,7 @@ Public Class WaveTests
         Dim form As Statistics = OpenLog(WriteLog(LogName(1, "LineK"), Shots(1, 5)))
         Dim wave As WaveForm = WaveOfShot(form, 2)
         PressKey(wave.StatisticsChartControl11.Chart1, Keys.Right)
-        Assert.Equal(3, Chart(form, 1).CursorPositon)
+        Assert.Equal(3, Chart(form, 1).CursorPosition)
         Assert.Equal("all_LineK_Press_Shot3_20261215_101631_MODULE1_261215", wave.Text)
         PressKey(wave.StatisticsChartControl11.Chart1, Keys.Left)
         Assert.Equal("all_LineK_Press_Shot2_20261215_101601_MODULE1_261215", wave.Text)
