@@ -54,9 +54,9 @@ Public Class Statistics
 
     Dim FormColumns As Integer = 2
     Dim MinimumHeight As Integer = 100
-    Dim Connection As Boolean = True
-    Dim temphh As Integer = 0
-    Dim tempMM As Integer = 0
+    Dim CursorsLinked As Boolean = True
+    Dim HourCount As Integer = 0
+    Dim LastMinute As Integer = 0
     Dim msgboxvisible As Boolean = True
 
     Dim inipath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) _
@@ -68,7 +68,7 @@ Public Class Statistics
     Public shotlogcount As Integer = 0
     Dim shotcount As Integer
     Dim shotmaxcount As Integer
-    Dim rfd As String
+    Dim Module1FileName As String
     Private replacemodulenumber As Integer = 2
     Private MeasureModuleNumber As Integer = 1
 
@@ -77,7 +77,7 @@ Public Class Statistics
     ''' down and up go to the previous and next value. SuppressKeyPress keeps the focused control
     ''' from also acting on the key.
     ''' </summary>
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub Statistics_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Console.Write(e.KeyValue)
         Select Case e.KeyCode
             Case Keys.Left
@@ -99,7 +99,7 @@ Public Class Statistics
     ''' <summary>
     ''' Charts 8-10 start hidden, and chart 7's table hides its first two columns.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Statistics_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         StatisticsChartControl7.DataGridViewStatistics.Columns(0).Visible = False
         StatisticsChartControl7.DataGridViewStatistics.Columns(1).Visible = False
         StatisticsChartControl1.Chart1.Titles(0).Text = My.Resources.ピーク値
@@ -241,7 +241,7 @@ Public Class Statistics
 
     End Sub
 
-    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub Statistics_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         StatisticsForm_Resize()
     End Sub
     ''' <summary>
@@ -458,11 +458,11 @@ Public Class Statistics
                                 ' first. A drop in the minutes, for example from 59 to 02, counts
                                 ' as the next hour. Hours count up from 0, the value set when the
                                 ' file is opened.
-                                If CInt(Mid(str, 1, 2)) < tempMM Then
-                                    temphh += 1
+                                If CInt(Mid(str, 1, 2)) < LastMinute Then
+                                    HourCount += 1
                                 End If
-                                DateTime.Add(CDate(FileNameDate(FileName) + " " + temphh.ToString + ":" + str))
-                                tempMM = CInt(Mid(str, 1, 2))
+                                DateTime.Add(CDate(FileNameDate(FileName) + " " + HourCount.ToString + ":" + str))
+                                LastMinute = CInt(Mid(str, 1, 2))
                             End If
 
                         Case 1 'interval
@@ -543,12 +543,12 @@ Public Class Statistics
                                 End If
                             End If
 
-                            If CInt(Mid(str, 1, 2)) < tempMM Then
-                                temphh += 1
+                            If CInt(Mid(str, 1, 2)) < LastMinute Then
+                                HourCount += 1
                             End If
-                            DateTime.Add(CDate(FileNameDate(FileName) + " " + temphh.ToString + ":" + str))
+                            DateTime.Add(CDate(FileNameDate(FileName) + " " + HourCount.ToString + ":" + str))
 
-                            tempMM = CInt(Mid(str, 1, 2))
+                            LastMinute = CInt(Mid(str, 1, 2))
                         End If
                     Case 1 'interval
                     Case 3
@@ -689,12 +689,12 @@ Public Class Statistics
                                 End If
                             End If
 
-                            If CInt(Mid(str, 1, 2)) < tempMM Then
-                                temphh += 1
+                            If CInt(Mid(str, 1, 2)) < LastMinute Then
+                                HourCount += 1
                             End If
-                            DateTime.Add(CDate(FileNameDate(FileName) + " " + temphh.ToString + ":" + str))
+                            DateTime.Add(CDate(FileNameDate(FileName) + " " + HourCount.ToString + ":" + str))
 
-                            tempMM = CInt(Mid(str, 1, 2))
+                            LastMinute = CInt(Mid(str, 1, 2))
                         End If
                     Case 1 'interval
                     Case 3
@@ -911,8 +911,8 @@ Public Class Statistics
 
             If FileName <> "" Then
                 ' Hour counting and the date prompt restart for the new file.
-                temphh = 0
-                tempMM = 0
+                HourCount = 0
+                LastMinute = 0
                 msgboxvisible = True
 
                 ' The module number comes from the file name. A name without MODULE1-3 keeps the
@@ -1339,7 +1339,7 @@ Public Class Statistics
                 ' MODULE1 path by swapping in the module number. After the loop, FileName holds
                 ' the last module's path.
                 For replacemodulenumber = 1 To modulecount
-                    Dim movefile As String = rfd.Replace("MODULE1", "MODULE" & replacemodulenumber)
+                    Dim movefile As String = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
                     FileName = movefile
                     If File.Exists(FileName) Then
                         fs = New FileStream(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
@@ -1403,10 +1403,10 @@ Public Class Statistics
         If FileName = "" Then Exit Sub
         With LastSelection
 
-            ' IntervalX is 1 after a file is read, so each press moves one shot. With Connection
+            ' IntervalX is 1 after a file is read, so each press moves one shot. With CursorsLinked
             ' set, every chart gets the same position.
             .CursorPosition -= LastSelection.IntervalX
-            If Connection Then
+            If CursorsLinked Then
 
                 For i As Integer = 1 To 10
                     CType(Me.FlowLayoutPanel1.Controls("StatisticsChartControl" & i), StatisticsChartControl).CursorPosition = _
@@ -1427,7 +1427,7 @@ Public Class Statistics
 
             .CursorPosition += LastSelection.IntervalX
 
-            If Connection Then
+            If CursorsLinked Then
 
                 For i As Integer = 1 To 10
                     CType(Me.FlowLayoutPanel1.Controls("StatisticsChartControl" & i), StatisticsChartControl).CursorPosition = _
@@ -1587,21 +1587,21 @@ Public Class Statistics
         統計ToolStripMenuItem.Checked = True
         計測ToolStripMenuItem.Checked = False
         addmode = True
-        rfd = ofd.FileName
+        Module1FileName = ofd.FileName
         ' Sibling paths are built by replacing MODULE1, so the open file's path must contain it.
-        If Not rfd Like "*MODULE1*" Then
+        If Not Module1FileName Like "*MODULE1*" Then
             MsgBox(My.Resources.String12)
             Exit Sub
         End If
         For replacemodulenumber = 2 To 3
-            Dim movefile As String = rfd.Replace("MODULE1", "MODULE" & replacemodulenumber)
+            Dim movefile As String = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
             FileName = movefile
             If FileName = "" Then
                 Exit For
 
             End If
-            temphh = 0
-            tempMM = 0
+            HourCount = 0
+            LastMinute = 0
             msgboxvisible = True
             If File.Exists(FileName) Then
                 fs = New FileStream(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
@@ -1651,7 +1651,7 @@ Public Class Statistics
         ' Opens a reader for each module file that exists, choosing the reader by the module
         ' number in its path.
         For replacemodulenumber = 1 To modulecount
-            Dim movefile As String = rfd.Replace("MODULE1", "MODULE" & replacemodulenumber)
+            Dim movefile As String = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
             FileName = movefile
             If File.Exists(FileName) Then
 

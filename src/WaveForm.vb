@@ -5,15 +5,14 @@ Public Class WaveForm
     Private FCursor As System.Windows.Forms.DataVisualization.Charting.Cursor
     Private ShotNo As ArrayList
     Private WaveData(24) As ArrayList
-    Public tempArray As System.Array
-    Public temp2array As System.Array
-    Public temp3array As System.Array
-    Private tempmaxlength As Integer
+    Public module1Lines As System.Array
+    Public module2Lines As System.Array
+    Public module3Lines As System.Array
+    Private rowCount As Integer
     Private module1temparray As System.Array
     Private module2array As System.Array
     Private module3array As System.Array
-    Public waveformaccess As Boolean = False
-    Private chcrear As Integer = 1
+    Public showValues As Boolean = False
     Private chdata As System.Array
     Private WaveChartValue(24) As Double
    
@@ -25,7 +24,7 @@ Public Class WaveForm
         Me.Hide()
 
     End Sub
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub WaveForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Console.Write(e.KeyValue)
         Select Case e.KeyCode
             Case Keys.Left
@@ -145,7 +144,7 @@ Public Class WaveForm
         Dim alltext As String = myReader.ReadToEnd()
         myReader.Close()
         myFS.Close()
-        tempArray = Split(alltext, vbCrLf)
+        module1Lines = Split(alltext, vbCrLf)
         ShotNo = New ArrayList()
 
         For i As Integer = 0 To 24 Step 1
@@ -153,7 +152,7 @@ Public Class WaveForm
             WaveData(i) = New ArrayList()
         Next
         Dim dT As Double
-        dT = CDbl(CInt(tempArray(1).Split(":")(2).Split("m")(0)) / 1000)
+        dT = CDbl(CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000)
         StatisticsChartControl11.IntervalX = dT
 
         With StatisticsChartControl11.Chart1.ChartAreas(0)
@@ -161,16 +160,15 @@ Public Class WaveForm
             .AxisX.ScaleView.SmallScrollSize = dT
             .AxisX.ScaleView.SmallScrollMinSize = dT
         End With
-        chcrear = 1
 
 
-        For chcrear = 1 To 24
-            StatisticsChartControl11.Chart1.Series("Series" & CStr(chcrear)).Points.Clear()
+        For ch As Integer = 1 To 24
+            StatisticsChartControl11.Chart1.Series("Series" & ch).Points.Clear()
 
         Next
 
-        For I As Integer = 7 To tempArray.Length - 1
-            chdata = Split(tempArray(I), ",")
+        For I As Integer = 7 To module1Lines.Length - 1
+            chdata = Split(module1Lines(I), ",")
             Dim V As Double
             Dim i2 As Integer = 1
             For i2 = 1 To chdata.Length - 1 Step 1
@@ -209,7 +207,7 @@ Public Class WaveForm
 
 
     ''' <summary>
-    ''' Merges a second or third module file onto the module 1 lines left in tempArray, so
+    ''' Merges a second or third module file onto the module 1 lines left in module1Lines, so
     ''' ReadWaveForm must have run first. Only modulecount 2 and 3 are handled.
     ''' </summary>
     Public Sub AddReadWaveForm(ByVal filename As String)
@@ -230,13 +228,13 @@ Public Class WaveForm
             myReader.Close()
             myFS.Close()
 
-            temp2array = Split(alltext, vbCrLf)
+            module2Lines = Split(alltext, vbCrLf)
 
             ' Row count is taken from the shorter file, and both line arrays are indexed up to it.
-            tempmaxlength = tempArray.Length
+            rowCount = module1Lines.Length
 
-            If tempmaxlength > temp2array.Length Then
-                tempmaxlength = temp2array.Length
+            If rowCount > module2Lines.Length Then
+                rowCount = module2Lines.Length
 
 
             End If
@@ -247,7 +245,7 @@ Public Class WaveForm
             Dim dT As Double
             ' The interval always comes from the module 1 header. The added file's own header is
             ' not read.
-            dT = CDbl(CInt(tempArray(1).Split(":")(2).Split("m")(0)) / 1000)
+            dT = CDbl(CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000)
             StatisticsChartControl11.IntervalX = dT
 
             With StatisticsChartControl11.Chart1.ChartAreas(0)
@@ -257,15 +255,15 @@ Public Class WaveForm
 
             End With
 
-            For chcrear = 1 To 24 Step 1
-                StatisticsChartControl11.Chart1.Series("Series" & chcrear.ToString).Points.Clear()
+            For ch As Integer = 1 To 24 Step 1
+                StatisticsChartControl11.Chart1.Series("Series" & ch.ToString).Points.Clear()
 
             Next
 
-            For i As Integer = 7 To tempmaxlength - 1 Step 1
+            For i As Integer = 7 To rowCount - 1 Step 1
 
-                chdata = Split(tempArray(i), ",")
-                module2array = Split(temp2array(i), ",")
+                chdata = Split(module1Lines(i), ",")
+                module2array = Split(module2Lines(i), ",")
 
 
                 ' The column count comes from the shorter of the module 1 and module 2 rows.
@@ -330,15 +328,15 @@ Public Class WaveForm
             myReader.Close()
             myFS.Close()
 
-            temp3array = Split(alltext, vbCrLf)
+            module3Lines = Split(alltext, vbCrLf)
 
-            tempmaxlength = tempArray.Length
+            rowCount = module1Lines.Length
 
-            If tempmaxlength > temp2array.Length Then
-                tempmaxlength = temp2array.Length
+            If rowCount > module2Lines.Length Then
+                rowCount = module2Lines.Length
             End If
-            If tempmaxlength > temp3array.Length Then
-                tempmaxlength = temp3array.Length
+            If rowCount > module3Lines.Length Then
+                rowCount = module3Lines.Length
 
             End If
 
@@ -346,7 +344,7 @@ Public Class WaveForm
 
             'Graph 基本設定
             Dim dT As Double
-            dT = CDbl(CInt(tempArray(1).Split(":")(2).Split("m")(0)) / 1000)
+            dT = CDbl(CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000)
             StatisticsChartControl11.IntervalX = dT
 
             With StatisticsChartControl11.Chart1.ChartAreas(0)
@@ -356,16 +354,16 @@ Public Class WaveForm
 
             End With
 
-            For chcrear = 1 To 24 Step 1
-                StatisticsChartControl11.Chart1.Series("Series" & chcrear.ToString).Points.Clear()
+            For ch As Integer = 1 To 24 Step 1
+                StatisticsChartControl11.Chart1.Series("Series" & ch.ToString).Points.Clear()
 
             Next
 
-            For i As Integer = 7 To tempmaxlength - 1 Step 1
+            For i As Integer = 7 To rowCount - 1 Step 1
 
-                chdata = Split(tempArray(i), ",")
-                module2array = Split(temp2array(i), ",")
-                module3array = Split(temp3array(i), ",")
+                chdata = Split(module1Lines(i), ",")
+                module2array = Split(module2Lines(i), ",")
+                module3array = Split(module3Lines(i), ",")
 
                 ' The column count comes from the shortest of the three modules' rows.
                 For i2 = 1 To Math.Min(chdata.Length, Math.Min(module2array.Length, module3array.Length)) - 1 Step 1
@@ -421,24 +419,24 @@ Public Class WaveForm
     End Sub
     Private Sub 開くToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 開くToolStripMenuItem.Click
 
-        Dim hodoForm As New OpenFileDialog()
+        Dim ofd As New OpenFileDialog()
         ' If the dialog is cancelled, FileName stays empty and nothing is loaded.
-        hodoForm.FileName = ""
-        hodoForm.InitialDirectory = Environment.GetEnvironmentVariable("USERPROFILE") & "\MMS_DATA"
-        hodoForm.Filter = My.Resources.Resources.String5
-        hodoForm.FilterIndex = 1
-        hodoForm.Title = My.Resources.Resources.String6
-        hodoForm.RestoreDirectory = True
-        hodoForm.CheckFileExists = True
-        hodoForm.CheckPathExists = True
+        ofd.FileName = ""
+        ofd.InitialDirectory = Environment.GetEnvironmentVariable("USERPROFILE") & "\MMS_DATA"
+        ofd.Filter = My.Resources.Resources.String5
+        ofd.FilterIndex = 1
+        ofd.Title = My.Resources.Resources.String6
+        ofd.RestoreDirectory = True
+        ofd.CheckFileExists = True
+        ofd.CheckPathExists = True
 
 
-        If hodoForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Console.WriteLine(hodoForm.FileName)
+        If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Console.WriteLine(ofd.FileName)
         End If
 
 
-        Dim filename As String = hodoForm.FileName
+        Dim filename As String = ofd.FileName
 
         If filename <> "" Then
             ReadWaveForm(filename)
@@ -459,14 +457,14 @@ Public Class WaveForm
     ''' Handles CursorPositionChanged. The sender becomes LastSelection, which the arrow keys and
     ''' value toggle act on, and its view is copied to chart 1 on Statistics.
     ''' </summary>
-    Private Sub StatisticsChartControl1_AxisViewChanged(sender As Object, e As EventArgs) Handles StatisticsChartControl11.CursorPositionChanged
+    Private Sub StatisticsChartControl11_CursorPositionChanged(sender As Object, e As EventArgs) Handles StatisticsChartControl11.CursorPositionChanged
 
 
         Dim senderchart As StatisticsChartControl = CType(sender, StatisticsChartControl)
         Statistics.LastSelection = senderchart
-        Dim tempcontrol As StatisticsChartControl = Statistics.FlowLayoutPanel1.Controls("StatisticsChartControl" & CStr(1))
-        If Not tempcontrol Is senderchart Then
-            With tempcontrol.Chart1.ChartAreas(0)
+        Dim mainChart As StatisticsChartControl = Statistics.StatisticsChartControl1
+        If Not mainChart Is senderchart Then
+            With mainChart.Chart1.ChartAreas(0)
                 .AxisX.ScaleView.Position = senderchart.Chart1.ChartAreas(0).AxisX.ScaleView.Position
                 .AxisX.ScaleView.Size = senderchart.Chart1.ChartAreas(0).AxisX.ScaleView.Size
                 .AxisX.IsMarginVisible = senderchart.Chart1.ChartAreas(0).AxisX.IsMarginVisible
@@ -475,7 +473,7 @@ Public Class WaveForm
 
         Console.WriteLine(Me.StatisticsChartControl11.CursorPosition)
 
-        If waveformaccess = True Then
+        If showValues = True Then
 
             ChartValueStatusUpdate(Statistics.LastSelection)
         End If
@@ -497,7 +495,7 @@ Public Class WaveForm
     Private Sub 値表示ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 値表示ToolStripMenuItem.Click
         ' The on/off state is kept only in the menu text and compared against the resource string.
         If 値表示ToolStripMenuItem.Text = My.Resources.値表示 Then
-            waveformaccess = True
+            showValues = True
             ' Turning display on steps the cursor back one interval. For example, 2.0 with
             ' IntervalX 0.5 becomes 1.5, and chart 1 on Statistics is set to match.
             Statistics.LastSelection.CursorPosition = Statistics.LastSelection.CursorPosition - Statistics.LastSelection.IntervalX
@@ -507,7 +505,7 @@ Public Class WaveForm
             値表示ToolStripMenuItem.Text = My.Resources.値非表示
         Else
             値表示ToolStripMenuItem.Text = My.Resources.値表示
-            waveformaccess = False
+            showValues = False
         End If
 
        

@@ -25,7 +25,7 @@ Public Class ChartTests
     End Sub
 
     Private Shared Sub Key(ByVal form As Form, ByVal k As Keys)
-        Run(form, "Form1_KeyDown", form, New KeyEventArgs(k))
+        Run(form, "Statistics_KeyDown", form, New KeyEventArgs(k))
     End Sub
 
     <Fact>

@@ -112,12 +112,12 @@ Public Class WaveTests
         Dim form As Statistics = OpenLog(WriteLog(LogName(1, "LineV"), Shots(1, 5)))
         Dim wave As WaveForm = WaveOfShot(form, 4)
         Click(wave, "値表示ToolStripMenuItem_Click")
-        Assert.True(wave.waveformaccess)
+        Assert.True(wave.showValues)
         Assert.Equal(App.Resources.値非表示, wave.値表示ToolStripMenuItem.Text)
         Assert.Equal(3, form.LastSelection.CursorPosition)
         Assert.StartsWith("102/1015/1016/1017/1018/1019/1020/1021/0/", wave.ToolStripStatusLabel1.Text)
         Click(wave, "値表示ToolStripMenuItem_Click")
-        Assert.False(wave.waveformaccess)
+        Assert.False(wave.showValues)
         Assert.Equal(App.Resources.値表示, wave.値表示ToolStripMenuItem.Text)
     End Sub
 
