@@ -124,7 +124,7 @@ Public Class Statistics
         ' Charts are looked up by name, so they must keep the names StatisticsChartControl1 to 10
         ' inside FlowLayoutPanel1.
         For i As Integer = 8 To 10
-            CType(Me.FlowLayoutPanel1.Controls("StatisticsChartControl" & i.ToString), StatisticsChartControl).Visible = False
+            Me.FlowLayoutPanel1.Controls("StatisticsChartControl" & i).Visible = False
         Next i
 
         Me.Size = New Size(1000, 680)
@@ -219,7 +219,7 @@ Public Class Statistics
         ' one row. For example, a form 680 high with 7 rows gives 97 per row, so 6 rows of 113 are
         ' used.
         For i As Integer = 1 To ChartRowsCount - 1
-            Dim ChartHeight As Double = CDbl(Me.Height / ChartRowsCount)
+            Dim ChartHeight As Double = Me.Height / ChartRowsCount
 
             If ChartHeight >= MinimumHeight Then
                 Exit For
@@ -273,7 +273,6 @@ Public Class Statistics
         '表示するファイルデータを読み込む
         sr = New StreamReader(fs, Encoding.GetEncoding("Shift_JIS"))
         Dim i As Integer = 0
-        Dim lineItem As String = String.Empty
 
         Dim sw As New Stopwatch
         Dim line As String = ""
@@ -647,28 +646,12 @@ Public Class Statistics
     Private Sub AddDataLineMeasureRead(ByVal line As String)
         Dim temp As Array = Split(line, ",")
 
-        Dim temp1 As Array = Nothing
-        Dim temp2 As Array = Nothing
-
-
-        If MeasureModuleNumber = 1 Then
-            temp1 = Split(line, ",")
-        ElseIf MeasureModuleNumber = 2 Then
-            temp2 = Split(line, ",")
-        End If
-
-
         Dim length As Integer = temp.Length
 
         If length = 110 Then
 
             For index1 As Integer = 0 To 109
                 Dim str As String = temp(index1)
-                If MeasureModuleNumber = 1 Then
-                    str = temp1(index1)
-                ElseIf MeasureModuleNumber = 2 Then
-                    str = temp2(index1)
-                End If
                 If Trim(str) = "" Or str = "*******" Then
                     str = "0"
                 End If
@@ -788,8 +771,6 @@ Public Class Statistics
     ''' shotlogcount at the longest count seen.
     ''' </summary>
     Private Sub AddDataLineArrange(ByVal line As String)
-        Dim temp As Array = Split(line, ",")
-
         shotcount = 0
         shotmaxcount = 0
 
@@ -988,16 +969,15 @@ Public Class Statistics
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
                     ' ChartCount is the number of shots already drawn per channel, so with merged
-                    ' modules too the new points start there. The Double counter is turned back
-                    ' into an index with CInt.
-                    Dim chartCountminus As Double = CDbl(ChartCount)
+                    ' modules too the new points start there.
+                    Dim chartCountminus As Integer = ChartCount
 
                     ' Every chart in this branch uses the PkPrs length as its end, so the other
                     ' arrays must be at least as long as PkPrs.
-                    For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
+                    For k As Integer = chartCountminus To PkPrs(i).Count() - 1
 
-                        StatisticsChartControl1.Chart1.Series("Series" & i.ToString).Points.Add(PkPrs(i)(CInt(k)))
-                        j = CInt(k)
+                        StatisticsChartControl1.Chart1.Series("Series" & i.ToString).Points.Add(PkPrs(i)(k))
+                        j = k
                     Next
 
                 Next
@@ -1026,10 +1006,10 @@ Public Class Statistics
             If addmode And 計測ToolStripMenuItem.Checked Then
 
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount)
-                    For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
-                        StatisticsChartControl2.Chart1.Series("Series" & i.ToString).Points.Add(PkTime(i)(CInt(k)))
-                        j = CInt(k)
+                    Dim chartCountminus As Integer = ChartCount
+                    For k As Integer = chartCountminus To PkPrs(i).Count() - 1
+                        StatisticsChartControl2.Chart1.Series("Series" & i.ToString).Points.Add(PkTime(i)(k))
+                        j = k
                     Next
 
                 Next
@@ -1056,10 +1036,10 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount)
-                    For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
-                        StatisticsChartControl3.Chart1.Series("Series" & i.ToString).Points.Add(TsecDat(i)(CInt(k)))
-                        j = CInt(k)
+                    Dim chartCountminus As Integer = ChartCount
+                    For k As Integer = chartCountminus To PkPrs(i).Count() - 1
+                        StatisticsChartControl3.Chart1.Series("Series" & i.ToString).Points.Add(TsecDat(i)(k))
+                        j = k
                     Next
 
                 Next
@@ -1087,10 +1067,10 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount)
-                    For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
-                        StatisticsChartControl4.Chart1.Series("Series" & i.ToString).Points.Add(EjctDat(i)(CInt(k)))
-                        j = CInt(k)
+                    Dim chartCountminus As Integer = ChartCount
+                    For k As Integer = chartCountminus To PkPrs(i).Count() - 1
+                        StatisticsChartControl4.Chart1.Series("Series" & i.ToString).Points.Add(EjctDat(i)(k))
+                        j = k
 
                     Next
 
@@ -1122,10 +1102,10 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount)
-                    For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
-                        StatisticsChartControl5.Chart1.Series("Series" & i.ToString).Points.Add(IntegDat(i)(CInt(k)))
-                        j = CInt(k)
+                    Dim chartCountminus As Integer = ChartCount
+                    For k As Integer = chartCountminus To PkPrs(i).Count() - 1
+                        StatisticsChartControl5.Chart1.Series("Series" & i.ToString).Points.Add(IntegDat(i)(k))
+                        j = k
                     Next
 
                 Next
@@ -1155,10 +1135,10 @@ Public Class Statistics
 
             If addmode And 計測ToolStripMenuItem.Checked Then
                 For i As Integer = 1 To modulecount * 8
-                    Dim chartCountminus As Double = CDbl(ChartCount)
-                    For k As Double = chartCountminus To CDbl(PkPrs(i).Count() - 1)
-                        StatisticsChartControl6.Chart1.Series("Series" & i.ToString).Points.Add(IntegPkDat(i)(CInt(k)))
-                        j = CInt(k)
+                    Dim chartCountminus As Integer = ChartCount
+                    For k As Integer = chartCountminus To PkPrs(i).Count() - 1
+                        StatisticsChartControl6.Chart1.Series("Series" & i.ToString).Points.Add(IntegPkDat(i)(k))
+                        j = k
                     Next
 
                 Next
@@ -1242,44 +1222,34 @@ Public Class Statistics
             ' Scrolls each view so the newest point sits at the right edge. For example, 120
             ' points and a view size of 50 give position 70.
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             view = Me.StatisticsChartControl2.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             view = Me.StatisticsChartControl3.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             view = Me.StatisticsChartControl4.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             view = Me.StatisticsChartControl5.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             view = Me.StatisticsChartControl6.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             view = Me.StatisticsChartControl7.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
 
             view = Me.StatisticsChartControl8.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             view = Me.StatisticsChartControl9.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             view = Me.StatisticsChartControl10.Chart1.ChartAreas(0).AxisX.ScaleView
             view.Position = ChartCount - view.Size
-            view = Nothing
 
             ' A result of one point or fewer counts as a file without data. The message is shown
             ' and FileName is cleared, so the cursor keys, the timer and the status bar ignore the
@@ -1287,7 +1257,7 @@ Public Class Statistics
             If ChartCount > 1 Then
                 TableUpdate()
             Else
-                Dim res As MsgBoxResult = MsgBox(My.Resources.String7 + FileName + My.Resources.String8 + _
+                MsgBox(My.Resources.String7 + FileName + My.Resources.String8 + _
                                                  vbNewLine + My.Resources.String9)
                 FileName = ""
             End If
@@ -1305,7 +1275,6 @@ Public Class Statistics
         ' Starts following the log every 500 ms, the Timer1.Interval set in the designer.
         Timer1.Enabled = True
         Me.Text = My.Resources.MMS計測データ + " " + FileName
-        Dim ts As ToolStripMenuItem = sender
         計測ToolStripMenuItem.Checked = True
         統計ToolStripMenuItem.Checked = False
 
@@ -1314,8 +1283,6 @@ Public Class Statistics
     Private Sub 統計ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 統計ToolStripMenuItem.Click
         Timer1.Enabled = False
         Me.Text = My.Resources.MMS統計データ + " " + Path.GetFileNameWithoutExtension(FileName)
-        Dim ts As ToolStripMenuItem = sender
-        ts.Checked = True
         統計ToolStripMenuItem.Checked = True
         計測ToolStripMenuItem.Checked = False
 
@@ -1339,8 +1306,7 @@ Public Class Statistics
                 ' MODULE1 path by swapping in the module number. After the loop, FileName holds
                 ' the last module's path.
                 For replacemodulenumber = 1 To modulecount
-                    Dim movefile As String = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
-                    FileName = movefile
+                    FileName = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
                     If File.Exists(FileName) Then
                         fs = New FileStream(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
 
@@ -1506,9 +1472,6 @@ Public Class Statistics
 
     End Sub
 
-    Private Sub バージョンToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
     Private Sub EnglishToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnglishToolStripMenuItem.Click
         Dim culture As String = "en-US"
         WriteCulture(culture)
@@ -1532,13 +1495,12 @@ Public Class Statistics
             Directory.CreateDirectory(inipath)
         End If
 
-        Dim hink1 As Integer
-        hink1 = FreeFile()
+        Dim hnd As Integer = FreeFile()
 
         ' OpenMode.Output replaces the file, so only the newest choice is kept.
-        FileOpen(hink1, inifile, OpenMode.Output)
-        PrintLine(hink1, culture)
-        FileClose(hink1)
+        FileOpen(hnd, inifile, OpenMode.Output)
+        PrintLine(hnd, culture)
+        FileClose(hnd)
     End Sub
 
 
@@ -1594,8 +1556,7 @@ Public Class Statistics
             Exit Sub
         End If
         For replacemodulenumber = 2 To 3
-            Dim movefile As String = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
-            FileName = movefile
+            FileName = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
             If FileName = "" Then
                 Exit For
 
@@ -1640,9 +1601,7 @@ Public Class Statistics
         Timer1.Enabled = False
 
         Dim i As Integer = 0
-        Dim lineItem As String = String.Empty
         Dim sw As New Stopwatch
-        Dim line() As String = {"", "", ""}
         Dim line1 As String = ""
         Dim line2 As String = ""
         Dim line3 As String = ""
@@ -1651,8 +1610,7 @@ Public Class Statistics
         ' Opens a reader for each module file that exists, choosing the reader by the module
         ' number in its path.
         For replacemodulenumber = 1 To modulecount
-            Dim movefile As String = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
-            FileName = movefile
+            FileName = Module1FileName.Replace("MODULE1", "MODULE" & replacemodulenumber)
             If File.Exists(FileName) Then
 
                 If FileName Like "*MODULE1*" Then

@@ -71,7 +71,6 @@ Public Class StatisticsChartControl
         ' An interval of 1 makes the cursor snap to whole shot positions. Positions are 1-based
         ' shot numbers along X.
         FCursor.Interval = 1
-        Dim ChartArea1 As New DataVisualization.Charting.ChartArea
         Chart1.ChartAreas("ChartArea1").CursorX = FCursor
         For i As Integer = 1 To 24
             ' All channels start visible. Slot 0 of CHonoff is never used.
@@ -82,7 +81,6 @@ Public Class StatisticsChartControl
 
     'リサイズのためのプロージャー
     Private Sub StatisticsChartControl_Resize(sender As Object, e As System.EventArgs) Handles MyBase.Resize
-        Dim param As Control = CType(sender, Control)
         ' Below 400 px the table is hidden and the chart takes the full width.
         If sender.width < 400 Then
             Chart1.Width = sender.width
@@ -107,7 +105,7 @@ Public Class StatisticsChartControl
             ' Comparing with Nothing compares with 0 for an Integer, so this branch handles a
             ' non-empty channel. ArrayList is indexed 1 to 24, and slot 0 is never read.
             If Channel.Length <> Nothing Then
-                CHAvg = CType(Channel, Double()).Average
+                CHAvg = Channel.Average
                 ' This is the population deviation, dividing by N. Example: values 1 and 3 give an
                 ' average of 2, a squared-deviation sum of 2, 2 / 2 = 1 and a sigma of 1.
                 CHSigma = Math.Sqrt((From i As Double In Channel Select (i - CHAvg) ^ 2).Sum() / Channel.Count)
@@ -137,7 +135,7 @@ Public Class StatisticsChartControl
         For CH As Integer = 1 To 24
             Dim Channel() As Integer = ArrayList(CH).ToArray(GetType(Integer))
             If Channel.Length <> Nothing Then
-                CHAvg = CType(Channel, Integer()).Average
+                CHAvg = Channel.Average
                 CHSigma = Math.Sqrt((From i As Integer In Channel Select (i - CHAvg) ^ 2).Sum() / Channel.Count)
                 DataGridViewStatistics.Rows.Add(CHonoff(CH), CH, CHAvg, Channel.Max, Channel.Min, CHSigma)
             ElseIf Channel.Length = Nothing Then
@@ -172,7 +170,7 @@ Public Class StatisticsChartControl
         For CH As Integer = 1 To 24
             Dim Channel() As Double = ArrayList(CH).ToArray(GetType(System.Double))
             If Channel.Length <> Nothing Then
-                CHAvg = CType(Channel, Double()).Average
+                CHAvg = Channel.Average
                 CHSigma = Math.Sqrt((From i As Double In Channel Select (i - CHAvg) ^ 2).Sum() / Channel.Count)
                 DataGridViewStatistics.Rows.Add(True, CH, CHAvg, Channel.Max, Channel.Min, CHSigma, Channel.Max, Channel.Sum * Interval)
             ElseIf Channel.Length = Nothing Then
@@ -346,9 +344,6 @@ Public Class StatisticsChartControl
         End Set
     End Property
 
-    Private Sub CursorPositionY()
-
-    End Sub
     Private Sub MarkerUpdate()
         If Filename <> "" And CurrentSeries IsNot Nothing Then
             ' The horizontal cursor is placed on the selected channel's value at the current shot.
@@ -442,8 +437,6 @@ Public Class StatisticsChartControl
                 LogFilenameBody = LogFilenameBody & "_" & SplitLogFilename.GetValue(i)
             End If
         Next
-        Dim LogFileExtension As String = SplitLogFilename.GetValue(SplitLogFilename.Length - 1)
-
         ' id is the 1-based cursor position, so the shot number and time come from index id - 1.
         Dim ShotNumber As Integer = LogShotNo.Item(id - 1)
         Dim ShotTime As Date = LogDateTime.Item(id - 1)
@@ -451,7 +444,6 @@ Public Class StatisticsChartControl
         Dim WaveFileDir As String = String.Format("{0:yyyy_MM}", ShotTime)
         Dim WaveFileNewDir As String = String.Format("{0:yyyy_MM_dd}", ShotTime)
         Dim WaveDateTime As String = String.Format("{0:yyyyMMdd}", ShotTime)
-        Dim WaveTime() As String = LogFileBody.Split("M"c)
         Dim WaveOnlyTime As String = String.Format("{0:HHmmss}", ShotTime.AddSeconds(AddSeconds))
 
         If Not Statistics.addmode Then
@@ -490,10 +482,6 @@ Public Class StatisticsChartControl
         Return WaveFile
     End Function
 
-    Private Sub Chart1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chart1.Resize
-        Dim AreaPosition As DataVisualization.Charting.ElementPosition = Chart1.ChartAreas(0).Position
-    End Sub
-
     Private Sub 座標軸設定ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 座標軸設定ToolStripMenuItem.Click
         Dim ChartDialog As New StatisticsChartControlDialog
         ChartDialog.ShowDialog(Me)
@@ -502,10 +490,8 @@ Public Class StatisticsChartControl
     Private Sub DataGridViewStatistics_RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewStatistics.RowHeaderMouseClick
         If e.RowIndex < Statistics.modulecount * 8 Then
             CurrentSeries = Chart1.Series("Series" & (e.RowIndex + 1).ToString)
-            ' Cells(5) is Sigma and Cells(2) is Avg, so the designer's column order onoff, CH,
-            ' Avg, Max, Min, Sigma must be kept.
-            Tolerance = CDbl(DataGridViewStatistics.Rows(e.RowIndex).Cells(5).Value)
-            Standard = CDbl(DataGridViewStatistics.Rows(e.RowIndex).Cells(2).Value)
+            Tolerance = CDbl(DataGridViewStatistics.Rows(e.RowIndex).Cells("Sigma").Value)
+            Standard = CDbl(DataGridViewStatistics.Rows(e.RowIndex).Cells("Avg").Value)
             MarkerUpdate()
         End If
     End Sub

@@ -9,12 +9,10 @@ Public Class WaveForm
     Public module2Lines As System.Array
     Public module3Lines As System.Array
     Private rowCount As Integer
-    Private module1temparray As System.Array
     Private module2array As System.Array
     Private module3array As System.Array
     Public showValues As Boolean = False
     Private chdata As System.Array
-    Private WaveChartValue(24) As Double
    
     Private Sub WaveForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Closing is cancelled and the form only hidden, so the same instance and its loaded data
@@ -75,7 +73,6 @@ Public Class WaveForm
         FCursor.IsUserEnabled = True '手動
         FCursor.IsUserSelectionEnabled = True '選択
 
-        Dim tempChartArea As New System.Windows.Forms.DataVisualization.Charting.ChartArea()
         With StatisticsChartControl11.Chart1.ChartAreas("ChartArea1")
             .CursorX = FCursor
             ' CursorX is now the same object as FCursor, so this turns off the manual setting made
@@ -152,7 +149,7 @@ Public Class WaveForm
             WaveData(i) = New ArrayList()
         Next
         Dim dT As Double
-        dT = CDbl(CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000)
+        dT = CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000
         StatisticsChartControl11.IntervalX = dT
 
         With StatisticsChartControl11.Chart1.ChartAreas(0)
@@ -170,8 +167,7 @@ Public Class WaveForm
         For I As Integer = 7 To module1Lines.Length - 1
             chdata = Split(module1Lines(I), ",")
             Dim V As Double
-            Dim i2 As Integer = 1
-            For i2 = 1 To chdata.Length - 1 Step 1
+            For i2 As Integer = 1 To chdata.Length - 1 Step 1
                 ' A blank or single-space cell is plotted and stored as 0 so that CDbl does not
                 ' throw on it.
                 If chdata(i2) = " " Or chdata(i2) = "" Then
@@ -245,7 +241,7 @@ Public Class WaveForm
             Dim dT As Double
             ' The interval always comes from the module 1 header. The added file's own header is
             ' not read.
-            dT = CDbl(CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000)
+            dT = CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000
             StatisticsChartControl11.IntervalX = dT
 
             With StatisticsChartControl11.Chart1.ChartAreas(0)
@@ -344,7 +340,7 @@ Public Class WaveForm
 
             'Graph 基本設定
             Dim dT As Double
-            dT = CDbl(CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000)
+            dT = CInt(module1Lines(1).Split(":")(2).Split("m")(0)) / 1000
             StatisticsChartControl11.IntervalX = dT
 
             With StatisticsChartControl11.Chart1.ChartAreas(0)
@@ -423,9 +419,9 @@ Public Class WaveForm
         ' If the dialog is cancelled, FileName stays empty and nothing is loaded.
         ofd.FileName = ""
         ofd.InitialDirectory = Environment.GetEnvironmentVariable("USERPROFILE") & "\MMS_DATA"
-        ofd.Filter = My.Resources.Resources.String5
+        ofd.Filter = My.Resources.String5
         ofd.FilterIndex = 1
-        ofd.Title = My.Resources.Resources.String6
+        ofd.Title = My.Resources.String6
         ofd.RestoreDirectory = True
         ofd.CheckFileExists = True
         ofd.CheckPathExists = True
@@ -443,16 +439,6 @@ Public Class WaveForm
         End If
 
     End Sub
-    Sub Button1_Click(sender As Object, e As EventArgs)
-
-
-    End Sub
-
-    Sub Button2_Click(sender As Object, e As EventArgs)
-
-
-    End Sub
-
     ''' <summary>
     ''' Handles CursorPositionChanged. The sender becomes LastSelection, which the arrow keys and
     ''' value toggle act on, and its view is copied to chart 1 on Statistics.
@@ -500,7 +486,7 @@ Public Class WaveForm
             ' IntervalX 0.5 becomes 1.5, and chart 1 on Statistics is set to match.
             Statistics.LastSelection.CursorPosition = Statistics.LastSelection.CursorPosition - Statistics.LastSelection.IntervalX
 
-            CType(Statistics.FlowLayoutPanel1.Controls("StatisticsChartControl" & CStr(1)), StatisticsChartControl).CursorPosition = Statistics.LastSelection.CursorPosition
+            Statistics.StatisticsChartControl1.CursorPosition = Statistics.LastSelection.CursorPosition
             ChartValueStatusUpdate(Statistics.LastSelection)
             値表示ToolStripMenuItem.Text = My.Resources.値非表示
         Else
