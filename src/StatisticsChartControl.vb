@@ -6,10 +6,6 @@ Public Class StatisticsChartControl
     Private LogShotNo As ArrayList
     Private LogDateTime As ArrayList
     Private ChartData As Object
-    Private Xmin As Double = 0 'X軸最小
-    Private Xmax As Double = 0 'X軸最大
-    Private Ymin As Double = 0
-    Private Ymax As Double = 0
     Public CurrentSeries As Object   '現在のチャンネル
     ''' <summary>
     ''' This is shared, so every instance of this control uses one wave window.
@@ -20,7 +16,6 @@ Public Class StatisticsChartControl
     Private ChartIntervalX As Integer   'X軸間隔
     Public addwavemode As Boolean = False
     Public wavemodulecount As Integer = 1
-    Private waveCH As Integer = 1   '所望のCH
     Private LogFilename As String
 
 #End Region
